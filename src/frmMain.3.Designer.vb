@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ActionstestenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActionstestenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DefinitionslisteaktualisierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fraAddInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents grpAddInfInput As System.Windows.Forms.GroupBox
+    Friend WithEvents lblInBeschreibung As System.Windows.Forms.Label
+    Friend WithEvents lblInPluginID As System.Windows.Forms.Label
+    Friend WithEvents lblInEventID As System.Windows.Forms.Label
+    Friend WithEvents lblInAddInf As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents grpAddInfOutHandler As System.Windows.Forms.GroupBox
+    Friend WithEvents lblOutHandlerName As System.Windows.Forms.Label
+    Friend WithEvents cboOut As System.Windows.Forms.ComboBox
+    Friend WithEvents lblOutPluginID As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblOutAddInf As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lblOutActionID As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lblOutHandlerAddInf As System.Windows.Forms.Label
+    Friend WithEvents cmdOhneOutHandler As System.Windows.Forms.Button
+    Friend WithEvents cmdActionsAusführen As System.Windows.Forms.Button
+    Friend WithEvents cmdEreignisAuslösen As System.Windows.Forms.Button
+    Friend WithEvents cmdBearbeiten As System.Windows.Forms.Button
+    Friend WithEvents cmdLöschen As System.Windows.Forms.Button
+    Friend WithEvents ZusätzlicheInformationenAnzeigenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdHoch As System.Windows.Forms.Button
+    Friend WithEvents cmdRunter As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AusDateiImportierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InternetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AufAktualisierungenPrüfenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeiterePluginsHerunterladenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeitereDefinitionslistenHerunterladenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HauptfensterSchließenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EinenOutputhandlerZuAllenDefinitionenHinzufügenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActionsZuMehrerenDefinitionenHinzufügenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InaktiveDefinitionenAnzeigenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OhneInaktiveDefinitionenSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdChangeOutputDesc As System.Windows.Forms.Button
+    Friend WithEvents cmdChangeInputDesc As System.Windows.Forms.Button
+End Class
