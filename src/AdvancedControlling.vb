@@ -308,7 +308,7 @@ Public Class AdvancedControlling
 
     Public ReadOnly Property InstanceID As Integer Implements X10Interfaces.IAdvancedControlling.InstanceID
         Get
-            Return InstanceID
+            Return ProgramManagment.InstanceID
         End Get
     End Property
 

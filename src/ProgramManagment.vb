@@ -541,13 +541,13 @@ DefinitionLoadCompleted:
             ' Only the first matching role is written, with Administrator checked first. If no
             ' role matches, no rights line is added.
             Select Case True
-                Case .IsInRole(Security.Principal.WindowsBuiltInRole.Administrator)
+                Case .IsInRole(System.Security.Principal.WindowsBuiltInRole.Administrator)
                     StringReturn &= "Rechte: Administrator"
-                Case .IsInRole(Security.Principal.WindowsBuiltInRole.PowerUser)
+                Case .IsInRole(System.Security.Principal.WindowsBuiltInRole.PowerUser)
                     StringReturn &= "Rechte: PowerUser"
-                Case .IsInRole(Security.Principal.WindowsBuiltInRole.User)
+                Case .IsInRole(System.Security.Principal.WindowsBuiltInRole.User)
                     StringReturn &= "Rechte: User"
-                Case .IsInRole(Security.Principal.WindowsBuiltInRole.Guest)
+                Case .IsInRole(System.Security.Principal.WindowsBuiltInRole.Guest)
                     StringReturn &= "Rechte: Gast"
             End Select
         End With

@@ -8,7 +8,7 @@ Partial Public Class frmMain
 
     Private Sub AddOptionMenuItemForPlugin(ByVal ThePlugin As IPlugin)
         Dim NewMenuItem As ToolStripMenuItem
-        NewMenuItem = New ToolStripMenuItem(ThePlugin.PluginName, Nothing, AddressOf OptionMenuHandler)
+        NewMenuItem = New ToolStripMenuItem(ThePlugin.PluginName, Nothing, OptionMenuHandler)
         NewMenuItem.Tag = ThePlugin.PluginID
         NewMenuItem.Visible = True
 

@@ -58,7 +58,7 @@ Public Module modUpdate
             WC.DownloadFile("http://v1.updates.example/plugins/update.php?Version=" & ActualVersionInfo.FilePrivatePart & "&Now=" & Hashe, updateFilePath)
         Catch ex As Exception
 
-            Log("DOWNLOAD ERROR during update:" & vbNewLine & GetLongExString(ex))
+            Log("DOWNLOAD ERROR during update:" & vbNewLine & frmException.GetLongExString(ex))
             results(0) = "downloaderror"
             Return results
         End Try
@@ -269,7 +269,7 @@ Public Module modUpdate
             Directory.CreateDirectory(ProgramManagment.SettingsFolder & "\Update")
             Directory.CreateDirectory(ProgramManagment.SettingsFolder & "\Update\Plugins")
         Catch ex As Exception
-            Log("Could not Create Directories in DownloadToCache(): " & GetLongExString(ex))
+            Log("Could not Create Directories in DownloadToCache(): " & frmException.GetLongExString(ex))
         End Try
 
         For Each file In Files
