@@ -1,0 +1,75 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Each test runs the program's own code on a fresh temporary program and settings folder whose
+''' Plugins folder holds the remote-control stand-in plugin, with the hosts and plugins loaded as
+''' Main loads them, and an empty definition list.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath, "x10test-" & Guid.NewGuid.ToString("N"))
+    Protected Shared ReadOnly AppFolder As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../bin/app"))
+    Protected Const RemoteID As Integer = 2
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.Combine(Folder, "Plugins"))
+        File.Copy(Path.Combine(AppFolder, "Plugins/X10Fernbedienung.dll"), Path.Combine(Folder, "Plugins/X10Fernbedienung.dll"))
+        ProgramManagment.ProgramFolder = Folder
+        ProgramManagment.SettingsFolder = Folder
+        ProgramManagment.LogFile = Folder & "\x10.log"
+        Settings = New clsSettingsManager(Folder & "\Settings.xml")
+        Settings.Setting("FadeMainForm") = "False"
+        Info = New frmStandardInfo
+        PluginManager.AvailableDeactPlugins.Clear()
+        DefinitionManager.Definitions.Clear()
+        DefinitionManager.InactiveDefinitions.Clear()
+        DefinitionManager.DefinitionListHasChanged = False
+        DefinitionManager.AusführungAbbrechen = False
+        DefinitionManager.ActiveDefinitionList = Folder & "\Definitionen.x10Rec"
+        DefinitionManager.CreateDefinitionList(DefinitionManager.ActiveDefinitionList)
+        Initializehosts()
+        Assert.True(LoadPlugins())
+    End Sub
+
+    ''' <summary>A definition: event EventID of input plugin InputID runs the given actions.</summary>
+    Protected Shared Function NewDefinition(ByVal InputID As Integer, ByVal EventID As Integer, ByVal ParamArray Actions() As StrucAction) As StrucDefinition
+        Dim Def As New StrucDefinition
+        Def.Input = New StrucEvent(InputID, EventID, "", "Ereignis " & EventID)
+        Def.Output = New clsActionCollection
+        For Each TheAction In Actions
+            Def.Output.Add(TheAction)
+        Next
+        Return Def
+    End Function
+
+    ''' <summary>The built-in action "MsgBox anzeigen" (4) with this text.</summary>
+    Protected Shared Function MsgBoxAction(ByVal Text As String) As StrucAction
+        Return New StrucAction With {.PluginID = 11, .ActionID = 4, .AdditionalInformation = Text, .Description = "MsgBox: " & Text}
+    End Function
+
+    ''' <summary>Adds the definitions as the program does when they are loaded.</summary>
+    Protected Shared Sub AddDefinitions(ByVal ParamArray Defs() As StrucDefinition)
+        For Each Def In Defs
+            DefinitionManager.Definitions.Add(Def)
+            PluginManager.InputPlugins(Def.Input.PluginID).EventLoadedToDefinitionList(Def.Input)
+        Next
+    End Sub
+
+    ''' <summary>Opens the main window as ShowMainForm does.</summary>
+    Protected Shared Function OpenMainForm() As frmMain
+        ProgramManagment.MainForm = New frmMain
+        ProgramManagment.MainForm.Show()
+        Return ProgramManagment.MainForm
+    End Function
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        If ProgramManagment.MainForm IsNot Nothing Then ProgramManagment.MainFormHasClosed()
+        For Each Open As Form In Application.OpenForms.Cast(Of Form).ToArray
+            Open.Dispose()
+        Next
+        UnloadPlugins()
+        If Info IsNot Nothing Then Info.Destroy()
+        Directory.Delete(Folder, True)
+    End Sub
+End Class
