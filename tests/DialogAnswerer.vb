@@ -64,7 +64,14 @@ Public Class DialogAnswerer
         Else
             ' Run after this tick, so that a dialog the answer opens is answered by a later tick.
             Dim Answer = Answers.Dequeue()
-            Dialog.BeginInvoke(New MethodInvoker(Sub() Answer(Dialog)))
+            Dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                     Try
+                                                         Answer(Dialog)
+                                                     Catch ex As Exception
+                                                         Unexpected.Add("Antwort fehlgeschlagen: " & ex.ToString)
+                                                         Dialog.Close()
+                                                     End Try
+                                                 End Sub))
         End If
     End Sub
 

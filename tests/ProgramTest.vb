@@ -63,6 +63,28 @@ Public MustInherit Class ProgramTest
         Return ProgramManagment.MainForm
     End Function
 
+    ''' <summary>Lets the program's timers run until the condition holds (at most ten seconds).</summary>
+    Protected Shared Sub WaitFor(ByVal Condition As Func(Of Boolean))
+        Dim Timeout = Now.AddSeconds(10)
+        While Not Condition() AndAlso Now < Timeout
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Assert.True(Condition())
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job that ends the program (Application.Exit) and takes off the quit message it
+    ''' leaves, so that it does not end the dialogs of later tests.
+    ''' </summary>
+    Protected Shared Sub RunAndEnd(ByVal Job As Action)
+        Try
+            Job()
+        Finally
+            Application.DoEvents()
+        End Try
+    End Sub
+
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         If ProgramManagment.MainForm IsNot Nothing Then ProgramManagment.MainFormHasClosed()
         For Each Open As Form In Application.OpenForms.Cast(Of Form).ToArray
