@@ -559,6 +559,7 @@ Partial Public Class frmMain
         For Each idx As Integer In liSelectedItems
             DefinitionManager.Definitions(idx).OutputHandler = defOutputHandler.OutputHandler
         Next
+        DefinitionManager.DefinitionListHasChanged = True
     End Sub
 
     Private Sub ActionsZuMehrerenDefinitionenHinzufügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionsZuMehrerenDefinitionenHinzufügenToolStripMenuItem.Click
@@ -595,6 +596,8 @@ Partial Public Class frmMain
                 Next
             Next
         End If
+        DefinitionManager.DefinitionListHasChanged = True
+        UpdateDefinitionList()
     End Sub
 
     Private Sub InfoanzeigekonfigurierenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InfoanzeigekonfigurierenToolStripMenuItem.Click
