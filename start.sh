@@ -11,5 +11,7 @@ if [ -z "$DISPLAY" ]; then
     export DISPLAY=:99
     sleep 1
 fi
+# Windows always has the Run key that the Autostart option writes; Mono keeps HKCU in files here.
+mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"
 export http_proxy="${http_proxy:-http://127.0.0.1:8010}"
 MONO_IOMAP=all exec mono bin/app/X10Receiver.NET.exe "$@"

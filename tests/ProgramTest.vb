@@ -56,6 +56,11 @@ Public MustInherit Class ProgramTest
         Next
     End Sub
 
+    ''' <summary>Marks the start as finished, as Main does before its message loop.</summary>
+    Protected Shared Sub MarkStarted(Optional ByVal Started As Boolean = True)
+        GetType(ProgramManagment).GetField("Inited", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Started)
+    End Sub
+
     ''' <summary>Opens the main window as ShowMainForm does.</summary>
     Protected Shared Function OpenMainForm() As frmMain
         ProgramManagment.MainForm = New frmMain
@@ -86,6 +91,7 @@ Public MustInherit Class ProgramTest
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        MarkStarted(False)
         If ProgramManagment.MainForm IsNot Nothing Then ProgramManagment.MainFormHasClosed()
         For Each Open As Form In Application.OpenForms.Cast(Of Form).ToArray
             Open.Dispose()
