@@ -32,6 +32,28 @@ Public MustInherit Class ProgramTest
         Assert.True(LoadPlugins())
     End Sub
 
+    ''' <summary>An output handler that leaves the actions to the host.</summary>
+    Protected Class DecliningHandler
+        Implements IOutputHandling
+        Public ReadOnly Property PluginID As Integer = 300 Implements IPlugin.PluginID
+        Public ReadOnly Property PluginName As String = "Ablehnend" Implements IPlugin.PluginName
+        Public ReadOnly Property PluginType As EnumPluginType = EnumPluginType.OutputHandling Implements IPlugin.PluginType
+        Public ReadOnly Property HasOptionWindow As Boolean Implements IPlugin.HasOptionWindow
+        Public Sub LoadPlugin(ByRef mHost As IHost) Implements IPlugin.LoadPlugin
+        End Sub
+        Public Sub ShowOptions() Implements IPlugin.ShowOptions
+        End Sub
+        Public Sub UnloadPlugin() Implements IPlugin.UnloadPlugin
+        End Sub
+        Public Function CatchAddinfo(ByRef TheHandler As StrucOutputHandler, IsEdit As Boolean) As Boolean Implements IOutputHandling.CatchAddinfo
+            Return True
+        End Function
+        Public Function DoHandlingForActions(Actions As clsActionCollection, ByRef AdditionalInformation As String) As Boolean Implements IOutputHandling.DoHandlingForActions
+            AdditionalInformation = "gesehen"
+            Return False
+        End Function
+    End Class
+
     ''' <summary>A definition: event EventID of input plugin InputID runs the given actions.</summary>
     Protected Shared Function NewDefinition(ByVal InputID As Integer, ByVal EventID As Integer, ByVal ParamArray Actions() As StrucAction) As StrucDefinition
         Dim Def As New StrucDefinition
