@@ -445,6 +445,7 @@ DefinitionLoadCompleted:
 
             Dim Resp As WebResponse = Req.GetResponse
             Dim ResponseMessage As String = New StreamReader(Resp.GetResponseStream()).ReadToEnd()
+            Resp.Close()
             ' Only the exact reply "uploaded" counts as success. Any other reply is logged and
             ' gives False.
             If ResponseMessage = "uploaded" Then Return True

@@ -19,7 +19,7 @@ Public Class frmDefTauscher
         lstRemote.Items.Clear()
         Dim data As String() = Nothing
         Try
-            data = Downloader.DownloadString("http://v1.updates.example/deflists/list.php").Split(vbCrLf)
+            data = Downloader.DownloadString("http://v1.updates.example/deflists/list.php").Split(vbCrLf.ToCharArray)
         Catch ex As System.Net.WebException
             MsgBox("Die Verbindung zum Lannozo-Server konnte nicht hergestellt werden. " & "Wenn Sie sicher sind, dass Ihre Internetverbindung funktioniert, versuchen Sie es bitte später erneut.") : Exit Sub
         End Try
