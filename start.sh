@@ -7,7 +7,7 @@ cd "$(dirname "$0")"
 [ -f bin/app/X10Receiver.NET.exe ] || dotnet build X10Receiver.NET.slnx
 [ -f bin/app/libuser32.so ] || gcc -shared -fPIC -o bin/app/libuser32.so stubs/user32/user32.c
 if [ -z "$DISPLAY" ]; then
-    Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &
+    Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &
     export DISPLAY=:99
     sleep 1
 fi
