@@ -101,18 +101,24 @@ Public Class FileMenuTests
         DefinitionManager.InactiveDefinitions.Add(NewDefinition(RemoteID, 2, MsgBoxAction("wieder da")))
         Dim Main = OpenMainForm()
         Using Answers As New DialogAnswerer(DialogAnswerer.Work(Of frmInactiveDefinitions)(Sub(f)
+                                                                                               f.lstDefinitions.Items(1).Selected = True
+                                                                                               f.cmdBearbeiten.PerformClick()
                                                                                                f.cmdSelectAll.PerformClick()
                                                                                                f.cmdErneutLaden.PerformClick()
                                                                                                Assert.Equal(1, f.lstDefinitions.Items.Count)
                                                                                                f.lstDefinitions.Items(0).Selected = True
                                                                                                f.cmdLöschen.PerformClick()
                                                                                                f.cmdClose.PerformClick()
-                                                                                           End Sub), DialogAnswerer.Click("OK"), DialogAnswerer.Click("Yes"))
+                                                                                           End Sub),
+                                            DialogAnswerer.Work(Of frmDefinition)(Sub(f)
+                                                                                      f.cmdActionBearbeiten.PerformClick()
+                                                                                      f.OK_Button.PerformClick()
+                                                                                  End Sub), DialogAnswerer.Type("bearbeitet"), DialogAnswerer.Click("OK"), DialogAnswerer.Click("Yes"))
             Main.InaktiveDefinitionenAnzeigenToolStripMenuItem.PerformClick()
-            Assert.Equal("Es fehlen noch folgende Plugins: 99.", Answers.Texts(1))
+            Assert.Equal("Es fehlen noch folgende Plugins: 99.", Answers.Texts(3))
         End Using
         Assert.Empty(DefinitionManager.InactiveDefinitions)
-        Assert.Equal("wieder da", DefinitionManager.Definitions.Single().Output(0).AdditionalInformation)
+        Assert.Equal("bearbeitet", DefinitionManager.Definitions.Single().Output(0).AdditionalInformation)
         Assert.Equal(1, Main.lstDefinitions.Items.Count)
         Assert.True(DefinitionManager.DefinitionListHasChanged)
     End Sub

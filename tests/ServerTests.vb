@@ -32,21 +32,26 @@ Public Class ServerTests
                 End Function)
     End Sub
 
-    ''' <summary>Answers the next request on the proxy port with this text, as a broken server might.</summary>
-    Private Shared Sub AnswerOnce(ByVal Text As String)
+    ''' <summary>
+    ''' Answers the next request on the proxy port with this text, as a broken server might; join
+    ''' the thread it returns before the port is used again.
+    ''' </summary>
+    Private Shared Function AnswerOnce(ByVal Text As String) As Threading.Thread
         Dim Listener As New TcpListener(IPAddress.Loopback, Port)
         Listener.Start()
-        Threading.ThreadPool.QueueUserWorkItem(Sub()
-                                                   Using Client = Listener.AcceptTcpClient(), Stream = Client.GetStream()
-                                                       Dim Reader As New StreamReader(Stream)
-                                                       While Reader.ReadLine() <> ""
-                                                       End While
-                                                       Dim Answer = System.Text.Encoding.UTF8.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & Text.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & Text)
-                                                       Stream.Write(Answer, 0, Answer.Length)
-                                                   End Using
-                                                   Listener.Stop()
-                                               End Sub)
-    End Sub
+        Dim Answering As New Threading.Thread(Sub()
+                                                  Using Client = Listener.AcceptTcpClient(), Stream = Client.GetStream()
+                                                      Dim Reader As New StreamReader(Stream)
+                                                      While Reader.ReadLine() <> ""
+                                                      End While
+                                                      Dim Answer = System.Text.Encoding.UTF8.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & Text.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & Text)
+                                                      Stream.Write(Answer, 0, Answer.Length)
+                                                  End Using
+                                                  Listener.Stop()
+                                              End Sub)
+        Answering.Start()
+        Return Answering
+    End Function
 
     ''' <summary>Writes an empty assembly whose file version is Version.</summary>
     Private Shared Sub WriteDll(ByVal FilePath As String, ByVal Version As String)
@@ -67,8 +72,9 @@ Public Class ServerTests
     End Sub
 
     <Fact> Public Sub BrokenOrMissingListIsAnError()
-        AnswerOnce("<Files><File Filename=")
+        Dim Answering = AnswerOnce("<Files><File Filename=")
         Assert.Equal({"parsingerror"}, modUpdate.UpdatesAvailable())
+        Answering.Join()
         Assert.Equal({"downloaderror"}, modUpdate.UpdatesAvailable())
         Dim Main = OpenMainForm()
         Using Answers As New DialogAnswerer(DialogAnswerer.Click("OK"))
@@ -98,11 +104,12 @@ Public Class ServerTests
     End Sub
 
     <Fact> Public Sub ExchangeListsOnlyDefinitionListsAndDownloadsAndUploadsThem()
-        AnswerOnce("Eins.x10Rec" & vbCrLf & "Notizen.txt" & vbCrLf & "Zwei.x10Rec")
+        Dim Answering = AnswerOnce("Eins.x10Rec" & vbCrLf & "Notizen.txt" & vbCrLf & "Zwei.x10Rec")
         Using Exchange As New frmDefTauscher
             Exchange.Show()
             Assert.Equal({"Eins.x10Rec", "Zwei.x10Rec"}, Exchange.lstRemote.Items.Cast(Of String))
         End Using
+        Answering.Join()
 
         File.WriteAllText(Path.Combine(ServerFolder, "deflists/Geteilt.x10Rec"), "<Definitions />")
         StartServer()
