@@ -9,8 +9,4 @@ Public Class frmAbout
         ProgramManagment.WriteAdvancedInfoToLogfile()
         ProgramManagment.UploadLog()
     End Sub
-
-    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        Me.Close()
-    End Sub
 End Class
