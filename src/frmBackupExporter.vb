@@ -68,7 +68,7 @@ Public Class frmBackupExporter
     End Sub
 
     Private Sub cmdUnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUnSelectAll.Click
-        For Each index As Integer In lstDefLists.CheckedIndices
+        For index As Integer = 0 To lstDefLists.Items.Count - 1
             lstDefLists.SetItemChecked(index, False)
         Next
     End Sub

@@ -25,7 +25,7 @@ Public Class frmBackupImporter
     End Sub
 
     Private Sub cmdUnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUnSelectAll.Click
-        For Each I As Integer In lstDefLists.CheckedIndices
+        For I As Integer = 0 To lstDefLists.Items.Count - 1
             lstDefLists.SetItemChecked(I, False)
         Next I
     End Sub

@@ -62,8 +62,8 @@ Partial Public Class frmMain
 
 
     ''' <summary>
-    ''' With fading off, the window hides at once. It also closes right away when a close is
-    ''' pending.
+    ''' With fading off, the window hides at once. When a close is pending, it also closes once the
+    ''' running event (such as FormClosing) has returned.
     ''' </summary>
     Public Sub FadeOut()
         If bFadeEnabled Then
@@ -74,7 +74,7 @@ Partial Public Class frmMain
             FadingIn = False
         Else
             Me.Hide()
-            If CloseAfterFadeOut > 0 Then Me.Close()
+            If CloseAfterFadeOut > 0 Then Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End If
     End Sub
 

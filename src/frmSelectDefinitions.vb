@@ -34,7 +34,7 @@ Partial Public Class frmSelectDefinitions
   End Sub
 
   Private Sub cmdNone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNone.Click
-    For Each c As Integer In lstDefs.CheckedIndices
+    For c As Integer = 0 To lstDefs.Items.Count - 1
       lstDefs.SetItemChecked(c, False)
     Next
   End Sub

@@ -28,7 +28,7 @@ Public Class frmUpdate
   End Sub
 
   Private Sub cmdNone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNone.Click
-    For Each c As Integer In lstFiles.CheckedIndices
+    For c As Integer = 0 To lstFiles.Items.Count - 1
       lstFiles.SetItemChecked(c, False)
     Next
   End Sub

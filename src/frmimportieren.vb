@@ -180,7 +180,7 @@ Public Class frmImportieren
     End Sub
 
     Private Sub cmdKeine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdKeine.Click
-        For Each Index As Integer In lstDefinitionen.CheckedIndices
+        For Index As Integer = 0 To lstDefinitionen.Items.Count - 1
             lstDefinitionen.SetItemChecked(Index, False)
         Next
     End Sub

@@ -131,6 +131,8 @@ Public Class DefinitionMenuTests
         AddDefinitions(NewDefinition(RemoteID, 0, MsgBoxAction("A")), NewDefinition(RemoteID, 1, MsgBoxAction("B")), NewDefinition(RemoteID, 2, MsgBoxAction("C")))
         Dim Main = OpenMainForm()
         Using New DialogAnswerer(DialogAnswerer.Work(Of frmSelectDefinitions)(Sub(f)
+                                                                                  f.cmdAll.PerformClick()
+                                                                                  f.cmdNone.PerformClick()
                                                                                   f.lstDefs.SetItemChecked(0, True)
                                                                                   f.lstDefs.SetItemChecked(2, True)
                                                                                   f.OK_Button.PerformClick()
@@ -180,6 +182,9 @@ Public Class DefinitionMenuTests
         Import.txtFile.Text = Other
         Import.cmdÖffnen.PerformClick()
         Assert.Equal({"Fünf ==> b", "Sechs ==> fehlt"}, Import.lstDefinitionen.Items.Cast(Of String))
+        Import.cmdAlle.PerformClick()
+        Import.cmdKeine.PerformClick()
+        Assert.Empty(Import.lstDefinitionen.CheckedItems)
         Import.cmdAlle.PerformClick()
         Using Answers As New DialogAnswerer(DialogAnswerer.Click("OK"))
             Import.cmdImport.PerformClick()

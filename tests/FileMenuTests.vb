@@ -75,6 +75,9 @@ Public Class FileMenuTests
         Dim Main = OpenMainForm()
         Using New DialogAnswerer(DialogAnswerer.Work(Of frmBackupExporter)(Sub(f)
                                                                                f.cmdSelectAll.PerformClick()
+                                                                               f.cmdUnSelectAll.PerformClick()
+                                                                               Assert.Empty(f.lstDefLists.CheckedItems)
+                                                                               f.cmdSelectAll.PerformClick()
                                                                                f.cmdSaveBackup.PerformClick()
                                                                            End Sub), DialogAnswerer.Type(Backup))
             Main.BackupexportierenToolStripMenuItem.PerformClick()
@@ -87,6 +90,9 @@ Public Class FileMenuTests
         Using Answers As New DialogAnswerer(DialogAnswerer.Type(Backup), DialogAnswerer.Work(Of frmBackupImporter)(Sub(f)
                                                                                                                      Dim Erste = f.lstDefLists.Items.IndexOf("Erste.x10Rec"), Zweite = f.lstDefLists.Items.IndexOf("Zweite.x10Rec")
                                                                                                                      Assert.Equal({True, False}, {f.lstDefLists.GetItemChecked(Erste), f.lstDefLists.GetItemChecked(Zweite)})
+                                                                                                                     f.cmdUnSelectAll.PerformClick()
+                                                                                                                     Assert.Empty(f.lstDefLists.CheckedItems)
+                                                                                                                     f.lstDefLists.SetItemChecked(Erste, True)
                                                                                                                      f.lstDefLists.SetItemChecked(Zweite, True)
                                                                                                                      f.cmdImport.PerformClick()
                                                                                                                  End Sub), DialogAnswerer.Click("Yes"))
@@ -157,5 +163,16 @@ Public Class FileMenuTests
         Assert.Null(PluginManager.Plugins)
         Assert.Null(Info)
         Assert.True(File.Exists(Path.Combine(Folder, "Settings.xml")))
+    End Sub
+
+    <Fact> Public Sub ClosingTheMainWindowEndsTheProgramWhenSoSetWithoutFading()
+        Settings.Setting("CloseMWandX10") = "True"
+        Dim Main = OpenMainForm()
+        RunAndEnd(Sub()
+                      Main.HauptfensterSchließenToolStripMenuItem.PerformClick()
+                      WaitFor(Function() PluginManager.Plugins Is Nothing)
+                  End Sub)
+        Assert.True(Main.IsDisposed)
+        Assert.Null(Info)
     End Sub
 End Class

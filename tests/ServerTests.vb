@@ -69,6 +69,19 @@ Public Class ServerTests
         File.Copy(Path.Combine(AppFolder, "X10Receiver.NET.exe"), Path.Combine(ServerFolder, "X10Receiver.NET.exe"))
         StartServer()
         Assert.Equal({"ok", "X10Fernbedienung.dll"}, modUpdate.UpdatesAvailable())
+
+        ' With every file unchecked in the list nothing is downloaded and the program goes on.
+        Dim Main = OpenMainForm()
+        Using New DialogAnswerer(DialogAnswerer.Work(Of frmUpdate)(Sub(f)
+                                                                       Assert.Equal({"X10Fernbedienung.dll"}, f.lstFiles.CheckedItems.Cast(Of String))
+                                                                       f.cmdNone.PerformClick()
+                                                                       Assert.Empty(f.lstFiles.CheckedItems)
+                                                                       f.cmdOK.PerformClick()
+                                                                   End Sub))
+            Main.AufAktualisierungenPrüfenToolStripMenuItem.PerformClick()
+        End Using
+        Assert.True(Main.Visible)
+        Assert.NotNull(PluginManager.Plugins)
     End Sub
 
     <Fact> Public Sub BrokenOrMissingListIsAnError()
