@@ -193,7 +193,7 @@ Module DefinitionManager
     'Lädt eine XMl-Datei mit einer Liste von definitionen und adden sie zur Liste hinzu
     Public Sub LoadDefinitionList(ByVal ListPath As String)
         ' Any error is shown and logged; ActiveDefinitionList and the title are then not updated,
-        ' because that happens only after a complete parse.
+        ' because that happens only after a complete parse, and the open list is read again.
         Try
             'Abbrechen, falls die Datei nicht existiert
             If Not FileIO.FileSystem.FileExists(ListPath) Then Exit Sub
@@ -234,8 +234,7 @@ Module DefinitionManager
                                         Select Case .Name
                                             Case "PluginID"
                                                 ' A non-numeric value makes CInt throw, which aborts
-                                                ' the load in the outer catch while keeping the
-                                                ' definitions added so far.
+                                                ' the load in the outer catch.
                                                 TempDefinition.Input.PluginID = CInt(.Value)
                                             Case "EventID"
                                                 TempDefinition.Input.EventID = CInt(.Value)
@@ -296,12 +295,15 @@ Module DefinitionManager
         Catch ex As Exception
             MessageBox.Show("Beim Laden der Definitionsliste ist ein Fehler aufgetreten: " + ex.Message + ". Eventuell ist die gewählte Datei nicht für den X10Receiver.NET. Standardmäßig wird die Definitionen.x10Rec geöffnet. Für weiteren Support wenden Sie sich bitte an support@vendor.example")
             ProgramManagment.Log("Error when opening DefList: " + vbCrLf + frmException.GetLongExString(ex))
+            ' The definitions read so far are replaced by the open list, so that saving does not
+            ' write them over it.
+            If ActiveDefinitionList <> ListPath AndAlso File.Exists(ActiveDefinitionList) Then LoadDefinitionList(ActiveDefinitionList) : Exit Sub
         End Try
 
         'Inaktive Definitionen anzeigen, falls welche geladen wurden
         If InactiveDefinitions.Count > 0 AndAlso MessageBox.Show("Eine oder mehrere Definitionen konnten nicht geladen werden, weil dazu erforderliche Plugins nicht aktiviert sind. Sie befinden sich im inaktiven Modus, d.h. sie werden weiterhin in der Definitionsliste gespeichert, können aber nicht ausgeführt werden. Wollen Sie das Dialogfeld ""Inaktive Definitionen"" aufrufen, wo Sie unter anderem die Möglichkeit zum vollautomatischen Download der fehlenden Plugins haben?", "Fehler beim Laden", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            ' The prompt sits after the Try, so it also appears after a failed load if inactive
-            ' definitions were collected before the error.
+            ' The prompt sits after the Try, so it also appears after a failed load that read no
+            ' other list, if inactive definitions were collected before the error.
             Dim FID As New frmInactiveDefinitions
             FID.Show()
         End If
@@ -473,9 +475,8 @@ Module DefinitionManager
                 End If
             End If
             DefinitionListHasChanged = True
-
-            MyDefinition.Dispose()
         End If
+        MyDefinition.Dispose()
     End Sub
 
     'Ändert eine definition

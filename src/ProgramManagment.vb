@@ -471,7 +471,7 @@ DefinitionLoadCompleted:
                 LogStream.WriteLine()
                 LogStream.Close()
             End Using
-        Catch ex As IO.IOException
+        Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
 
             MessageBox.Show("Auf die Datei """ & LogFile & """ konnte nicht zugegriffen werden. Entweder haben Sie dazu keine Rechte oder die Datei wird bereits verwendet (==> es sind mehrere Instanzen geöffnet). Bitte versuchen Sie, das Problem durch Löschen der Datei oder Neustarten des Computers zu beheben. Sollte das nicht funktionieren, können Sie sich gerne an v1@homeautomation.example wenden.", "Fehler beim Loggen", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

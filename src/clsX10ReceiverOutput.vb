@@ -14,7 +14,7 @@ Public Class clsX10ReceiverOutput
     ''' <param name="minimumWorkingSetSize">Untere Grenze bis zu der der von Windows freigegebene Ram komprimiert (gekürzt) wird. Negativer Wert: Der Grenzwert wird zurückgesetzt</param>
     ''' <param name="maximumWorkingSetSize">Obere Grenze, bis zu der der von Windows freigegebene Ram komprimiert (gekürzt) wird. Negativer Wert: Der Grenzwert wird zurückgesetzt</param>
     ''' <returns>Eine Zahl ungleich 0, wenn der Vorgang erfolgreich durchgeführt wurde</returns>
-    Public Declare Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal process As IntPtr, ByVal minimumWorkingSetSize As Integer, ByVal maximumWorkingSetSize As Integer) As Integer
+    Public Declare Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal process As IntPtr, ByVal minimumWorkingSetSize As IntPtr, ByVal maximumWorkingSetSize As IntPtr) As Integer
 
     ''' <summary>
     ''' The index of each entry is its ActionID, so entry n must match Case n in ExecuteAction and
@@ -105,9 +105,10 @@ Public Class clsX10ReceiverOutput
                 openFile.InitialDirectory = SettingsFolder
                 If openFile.ShowDialog = Windows.Forms.DialogResult.Cancel Then Return False
                 TheAction.Description = "Zweitinstanz (ID " & TheAction.AdditionalInformation & "): " & System.IO.Path.GetFileName(openFile.FileName)
-                ' The stored value becomes "ID path", for example "3 C:\lists\a.x10Rec".
-                ' ExecuteAction appends this string as it stands after "-InstanceID ".
-                TheAction.AdditionalInformation &= " " & openFile.FileName
+                ' The stored value becomes "ID "path"", for example "3 "C:\my lists\a.x10Rec"".
+                ' ExecuteAction appends this string as it stands after "-InstanceID "; the quotes
+                ' keep a path with spaces one argument.
+                TheAction.AdditionalInformation &= " """ & openFile.FileName & """"
                 Return True
             Case Else
                 Dim TheList() As String = GetTheList()

@@ -32,29 +32,28 @@ Public Class frmBackupExporter
         sfd.OverwritePrompt = True
         sfd.Title = "Backupdatei speichern"
         If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim filee As New StreamWriter(sfd.FileName, False, System.Text.Encoding.Unicode)
-            filee.WriteLine("BackupTime=" & Now.ToFileTime)
-            Dim Filenames As String = ""
-            For Each file As FileInfo In lstDefLists.CheckedItems
-                ' Names are joined with a trailing "&", e.g. "a.x10Rec&b.x10Rec&". With nothing
-                ' ticked the line stays "BackupFiles=" and no file sections follow.
-                Filenames &= file.Name & "&"
-            Next
-            filee.WriteLine("BackupFiles=" & Filenames)
-            ' Walks CheckedItems in the same order as the header loop, so sections match the
-            ' BackupFiles list.
-            For Each file As FileInfo In lstDefLists.CheckedItems
-                filee.WriteLine("FileName=" & file.Name)
-                Dim filex As New StreamReader(file.FullName, System.Text.Encoding.Unicode)
-                ' Stream length in bytes halved, because UTF-16 uses two bytes per character; a
-                ' 200-byte file gives Size=100.
-                filee.WriteLine("Size=" & filex.BaseStream.Length / 2)
-                filee.Write(filex.ReadToEnd)
-                filee.WriteLine()
-                filex.Close()
-            Next
-            filee.Close()
-            filee.Dispose()
+            Using filee As New StreamWriter(sfd.FileName, False, System.Text.Encoding.Unicode)
+                filee.WriteLine("BackupTime=" & Now.ToFileTime)
+                Dim Filenames As String = ""
+                For Each file As FileInfo In lstDefLists.CheckedItems
+                    ' Names are joined with a trailing "&", e.g. "a.x10Rec&b.x10Rec&". With nothing
+                    ' ticked the line stays "BackupFiles=" and no file sections follow.
+                    Filenames &= file.Name & "&"
+                Next
+                filee.WriteLine("BackupFiles=" & Filenames)
+                ' Walks CheckedItems in the same order as the header loop, so sections match the
+                ' BackupFiles list.
+                For Each file As FileInfo In lstDefLists.CheckedItems
+                    filee.WriteLine("FileName=" & file.Name)
+                    Using filex As New StreamReader(file.FullName, System.Text.Encoding.Unicode)
+                        ' Stream length in bytes halved, because UTF-16 uses two bytes per character; a
+                        ' 200-byte file gives Size=100.
+                        filee.WriteLine("Size=" & filex.BaseStream.Length / 2)
+                        filee.Write(filex.ReadToEnd)
+                        filee.WriteLine()
+                    End Using
+                Next
+            End Using
             Me.Close()
         End If
     End Sub

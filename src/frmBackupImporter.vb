@@ -48,6 +48,7 @@ Public Class frmBackupImporter
         Dim s As String = sw.ReadLine
         If Not s.StartsWith("BackupTime=") Then
             MessageBox.Show("Datei fehlerhaft! (BackupTime erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            sw.Close()
             Return
         Else
             Dim dt As DateTime
@@ -59,6 +60,7 @@ Public Class frmBackupImporter
         s = sw.ReadLine
         If Not s.StartsWith("BackupFiles=") Then
             MessageBox.Show("Datei fehlerhaft! (BackupFileList erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            sw.Close()
             Return
         End If
         ' Substring(12) drops "BackupFiles=". Empty entries, such as one after a trailing "&", are
@@ -70,6 +72,7 @@ Public Class frmBackupImporter
                 lstDefLists.Items.Add(BackupFile, Not New FileInfo(ProgramManagment.SettingsFolder & "\" & BackupFile).Exists)
             End If
         Next
+        sw.Close()
     End Sub
 
     Private Sub cmdImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImport.Click
@@ -84,12 +87,14 @@ Public Class frmBackupImporter
             If Not DateiName.StartsWith("FileName=") Then DateiName = sw.ReadLine()
             If Not DateiName.StartsWith("FileName=") Then
                 MessageBox.Show("Datei fehlerhaft! (Filename erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                sw.Close()
                 Return
             Else
                 DateiName = DateiName.Substring(9)
                 Dim s As String = sw.ReadLine()
                 If Not s.StartsWith("Size=") Then
                     MessageBox.Show("Datei fehlerhaft! (FileSize ertwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    sw.Close()
                     Return
                 Else
                     ' Reads Size minus one characters. For example, Size=101 gives a 100-element

@@ -37,8 +37,8 @@ Public Class frmDefTauscher
         Try
             FileIO.FileSystem.DeleteFile(App.FullName & "\" & lstLokal.Text)
             RefreshLocal()
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show("Fehler beim Löschen: " & ex.Message)
         End Try
     End Sub
 
@@ -53,10 +53,12 @@ Public Class frmDefTauscher
             If IO.Path.GetFileName(lstRemote.Text) <> lstRemote.Text Then
                 Throw New ArgumentException("Ungültiger Dateiname: " & lstRemote.Text)
             End If
+            ' Downloaded beside the list first, so that a failed download leaves a local list as it was.
+            Downloader.DownloadFile("http://v1.updates.example/deflists/" & lstRemote.Text, newFile & ".download")
             If FileIO.FileSystem.FileExists(newFile) = True Then
                 FileIO.FileSystem.DeleteFile(newFile)
             End If
-            Downloader.DownloadFile("http://v1.updates.example/deflists/" & lstRemote.Text, newFile)
+            IO.File.Move(newFile & ".download", newFile)
         Catch ex As Exception
             MessageBox.Show("Fehler beim Download: " & ex.Message)
         End Try

@@ -499,7 +499,8 @@ Partial Public Class frmMain
             End If
         Next i
         DefinitionManager.DefinitionListHasChanged = True
-        ColorList(lstDefinitions.SelectedIndices(0))
+        ' From the row above the first selected one, which now holds the definition that moved up.
+        ColorList(Math.Max(lstDefinitions.SelectedIndices(0) - 1, 0))
     End Sub
 
     Private Sub AusDateiImportierenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AusDateiImportierenToolStripMenuItem.Click
@@ -557,7 +558,9 @@ Partial Public Class frmMain
         If defOutputHandler Is Nothing Then Exit Sub ' cancel
 
         For Each idx As Integer In liSelectedItems
-            DefinitionManager.Definitions(idx).OutputHandler = defOutputHandler.OutputHandler
+            ' Each definition gets its own copy, so that a handler's state (such as A/B) is kept per
+            ' definition.
+            DefinitionManager.Definitions(idx).OutputHandler = defOutputHandler.Clone.OutputHandler
         Next
         DefinitionManager.DefinitionListHasChanged = True
     End Sub
@@ -579,13 +582,13 @@ Partial Public Class frmMain
         defActions = dlgDef.GetOutputOnly()
         If defActions Is Nothing Then Exit Sub ' cancel
 
-        ' Yes inserts each action at position 0 of every selected definition. No appends them at
-        ' the end.
+        ' Yes inserts the actions, in their order, at the start of every selected definition. No
+        ' appends them at the end.
         If MessageBox.Show("Wollen Sie die gewählten Actions am Anfang der Actionlisten der Definitionen hinzufügen (JA) oder am Ende (NEIN)?", "Wo sollen die Actions eingefügt werden?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' first
             For Each idx As Integer In liSelectedItems
                 For Each act As StrucAction In defActions.Output
-                    DefinitionManager.Definitions(idx).Output.Insert(0, act)
+                    DefinitionManager.Definitions(idx).Output.Insert(defActions.Output.IndexOf(act), act)
                 Next
             Next
         Else

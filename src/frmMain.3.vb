@@ -127,9 +127,7 @@ Partial Public Class frmMain
 
             ' Editing is enabled only for exactly one selected row; every other button also works
             ' with several rows.
-            If lstDefinitions.SelectedIndices.Count = 1 Then
-                cmdBearbeiten.Enabled = True
-            End If
+            cmdBearbeiten.Enabled = (lstDefinitions.SelectedIndices.Count = 1)
         End If
     End Sub
     Private Sub ZusInfOutLeeren()

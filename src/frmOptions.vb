@@ -90,11 +90,12 @@ Public Class frmOptions
                 Dim RunKey As RegistryKey = .OpenSubKey("Run", True)
                 If chkAutorun.Checked Then
                     RunKey.SetValue("X10Receiver.NET", Application.ExecutablePath, RegistryValueKind.String)
-                    RunKey.Close()
                 Else
                     ' False means no exception is thrown when the value does not exist.
                     RunKey.DeleteValue("X10Receiver.NET", False)
                 End If
+                RunKey.Close()
+                .Close()
             End With
         End If
 

@@ -122,7 +122,12 @@ Public Class frmPluginDownloader
             MessageBox.Show("Die Datei " & lstRemotePlugins.Text & " existiert bereits. Bitte benutzen Sie die Updatefunktion (Hauptfenster Menü Aktualisieren/Auf Aktualisierungen prüfen), um die aktuellste Version zu erhalten.")
             Exit Sub
         End If
-        wc.DownloadFile("http://downloads.example/plugins/" & lstRemotePlugins.Text, File)
+        Try
+            wc.DownloadFile("http://downloads.example/plugins/" & lstRemotePlugins.Text, File)
+        Catch ex As System.Net.WebException
+            MessageBox.Show("Fehler beim Herunterladen!")
+            Exit Sub
+        End Try
         wc.Dispose()
         wc = Nothing
         If Not IO.File.Exists(File) Then
@@ -130,6 +135,7 @@ Public Class frmPluginDownloader
             Exit Sub
         Else
             lstLocalPlugins.Items.Add(lstRemotePlugins.Text)
+            cmdLöschen.Enabled = True
             PluginManager.CreatePlugin(File)
             MessageBox.Show("Das Plugin wurde erfolgreich heruntergeladen und aktiviert. Es kann nun (ohne Neustart) verwendet werden.", "Erfolgreich heruntergeladen", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If

@@ -130,13 +130,13 @@ Public Class frmPlugins
                     ' At least one input plugin and one output plugin must stay active.
                     If InputPlugins.Count <= 1 Then
                         MessageBox.Show("Sie können dieses Plugin nicht deaktivieren, weil es das letzte aktive Inputplugin ist!")
-                        Exit Sub
+                        e.NewValue = CheckState.Checked : Exit Sub
                     End If
                 End If
                 If Pl.PluginType And EnumPluginType.outputplugin Then
                     If OutputPlugins.Count <= 1 Then
                         MessageBox.Show("Sie können dieses Plugin nicht deaktivieren, weil es das letzte aktive Outputplugin ist!")
-                        Exit Sub
+                        e.NewValue = CheckState.Checked : Exit Sub
                     End If
                 End If
                 DeactPlugins &= "&" & Pl.PluginID & "&"
@@ -155,6 +155,8 @@ Public Class frmPlugins
                     If NeededDefs.Count > 0 Then
                         If MessageBox.Show("Dieses Plugin wird noch von " & NeededDefs.Count & " Definitionen benötigt. Diese Definitionen werden deaktiviert, wenn Sie dieses Plugin deaktivieren. Wollen Sie fortfahren?", "Plugin wird benötigt", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                             e.NewValue = CheckState.Checked
+                            DeactPlugins = DeactPlugins.Replace("&" & Pl.PluginID & "&", "")
+                            modExchange.Settings.Setting("DeactivatedPlugins") = DeactPlugins
                             Exit Sub
                         End If
                     End If
@@ -210,8 +212,8 @@ Public Class frmPlugins
 
     Private Sub lstPlugins_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstPlugins.MouseClick
         ' Only clicks within the first 16 pixels, roughly the checkbox column, toggle the item of
-        ' the selected row.
-        If e.X < 16 Then
+        ' the selected row, if a row is selected.
+        If e.X < 16 AndAlso lstPlugins.SelectedIndex <> -1 Then
             lstPlugins.SetItemChecked(lstPlugins.SelectedIndex, Not lstPlugins.CheckedIndices.Contains(lstPlugins.SelectedIndex))
             ' The flag stays set until MouseUp, which clears it.
             PluginStateAlreadyChanged = True

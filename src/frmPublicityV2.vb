@@ -11,6 +11,7 @@ Public Class frmPublicityV2
             X10Interfaces.Settings.Setting("PublicityShown") = "True"
             Dim f As New frmPublicityV2
             f.ShowDialog()
+            f.Dispose()
             X10Interfaces.Settings.Save()
         End If
     End Sub

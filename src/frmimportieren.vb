@@ -26,8 +26,9 @@ Public Class frmImportieren
         If Not IO.File.Exists(txtFile.Text) Then
             MessageBox.Show("Die angegebene Datei kann nicht gefunden werden")
         Else
+            Dim objReader As XmlTextReader = Nothing
             Try
-                Dim objReader As New XmlTextReader(txtFile.Text)
+                objReader = New XmlTextReader(txtFile.Text)
                 Dim ActualDef As New X10Interfaces.StrucDefinition
                 Dim newSetting As Boolean
                 With objReader
@@ -120,6 +121,7 @@ Public Class frmImportieren
                 End With
             Catch ex As Exception
                 ' A failed conversion, such as CInt on a non-numeric attribute, ends up here.
+                If objReader IsNot Nothing Then objReader.Close()
                 MessageBox.Show("Beim Laden der Definitionsliste ist ein Fehler aufgetreten: " & ex.Message & _
                                 ". Eventuell ist die gewählte Datei nicht für den X10Receiver.NET.")
                 ' Drops the partial result so the list and DefsToImp never show half a file.

@@ -139,7 +139,7 @@ Public Module modUpdate
                 Or results.Contains("X10Receiver.NET.exe") _
                 Or results.Contains("X10Interfaces.dll") Then
                     If DownloadToCache(results) = False Then
-                        Return True
+                        Return ""
                     Else
                         Try
                             'Downloaded, start Copy with Updater'
@@ -293,7 +293,7 @@ Public Module modUpdate
                 MessageBox.Show("Es wurde versucht, ein Update für die Updater.exe herunterzuladen. Leider hat der X10Receiver.NET keinen Schreibzugriff darauf. Bitte starten Sie den X10Receiver.NET mit Administratorrechten erneut (Rechtsklick auf die Datei, anschließend ""Als Administrator ausführen"". Vielen Dank für Ihr Verständnis!")
                 Return False
             Catch ex As WebException
-                If ex.InnerException.GetType Is GetType(UnauthorizedAccessException) Then
+                If TypeOf ex.InnerException Is UnauthorizedAccessException Then
                     MessageBox.Show("Es wurde versucht, ein Update für die Updater.exe herunterzuladen. Leider hat der X10Receiver.NET keinen Schreibzugriff darauf. Bitte starten Sie den X10Receiver.NET mit Administratorrechten erneut (Rechtsklick auf die Datei, anschließend ""Als Administrator ausführen"". Vielen Dank für Ihr Verständnis!")
                 Else
                     HandleException(ex, "Beim Updaten der Updater.exe aufgetreten.")

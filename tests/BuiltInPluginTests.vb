@@ -118,6 +118,15 @@ Public Class BuiltInPluginTests
         Assert.True(Output.CatchAddInfo(Plain, False))
         Assert.Equal("RAM-Verbrauch minimieren", Plain.Description)
 
+        ' The list path is quoted, so that a path with spaces reaches the second instance whole.
+        Dim List = Path.Combine(Folder, "mit Leerzeichen.x10Rec")
+        File.WriteAllText(List, "<Definitions />")
+        Dim Second As New StrucAction With {.PluginID = 11, .ActionID = 21}
+        Using New DialogAnswerer(DialogAnswerer.Type("3"), DialogAnswerer.Type(List))
+            Assert.True(Output.CatchAddInfo(Second, False))
+        End Using
+        Assert.Equal("3 """ & List & """", Second.AdditionalInformation)
+
         Using Answers As New DialogAnswerer(DialogAnswerer.Work(Of frmAbout)(Sub(f) f.OK_Button.PerformClick()))
             Execute(13)
             Assert.Equal("Über X10Receiver.NET", Answers.Texts.Single())

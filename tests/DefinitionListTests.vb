@@ -30,6 +30,20 @@ Public Class DefinitionListTests
         Next
     End Sub
 
+    <Fact> Public Sub ListThatFailsMidwayLeavesTheOpenListAsItWas()
+        AddDefinitions(NewDefinition(RemoteID, 1, MsgBoxAction("alt")))
+        DefinitionManager.SaveDefinitionList(DefinitionManager.ActiveDefinitionList)
+        Dim Opened = DefinitionManager.ActiveDefinitionList
+        Dim Broken = Path.Combine(Folder, "Kaputt.x10Rec")
+        File.WriteAllText(Broken, "<Definitions><Definition><Input PluginID=""2"" EventID=""5"" /></Definition><Definition><Input PluginID=""zwei"" /></Definition></Definitions>")
+        Using Answers As New DialogAnswerer(DialogAnswerer.Click("OK"))
+            DefinitionManager.LoadDefinitionList(Broken)
+            Assert.StartsWith("Beim Laden der Definitionsliste ist ein Fehler aufgetreten", Answers.Texts(0))
+        End Using
+        Assert.Equal(Opened, DefinitionManager.ActiveDefinitionList)
+        Assert.Equal({"alt"}, DefinitionManager.Definitions.Select(Function(d) d.Output(0).AdditionalInformation))
+    End Sub
+
     <Fact> Public Sub SettingsAreSavedAndReadBack()
         Dim Manager As New clsSettingsManager(Folder & "\Test.xml")
         Manager.Setting("Text") = "1 <&> ü"

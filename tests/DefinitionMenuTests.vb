@@ -147,6 +147,12 @@ Public Class DefinitionMenuTests
         Assert.Equal({"1", Nothing, "1"}, DefinitionManager.Definitions.Select(Function(d) d.OutputHandler?.AdditionalInformation))
         Assert.Equal(203, DefinitionManager.Definitions(2).OutputHandler.PluginID)
         Assert.True(DefinitionManager.DefinitionListHasChanged)
+        ' Each definition alternates on its own.
+        Using Answers As New DialogAnswerer(DialogAnswerer.Click("OK"), DialogAnswerer.Click("OK"))
+            DefinitionManager.RaiseAnEvent(New StrucEvent(RemoteID, 0, "", ""))
+            DefinitionManager.RaiseAnEvent(New StrucEvent(RemoteID, 2, "", ""))
+            Assert.Equal({"A", "C"}, Answers.Texts)
+        End Using
     End Sub
 
     <Fact> Public Sub ActionsAreAddedAtTheStartOrTheEnd()
@@ -160,13 +166,14 @@ Public Class DefinitionMenuTests
                                      DialogAnswerer.Work(Of frmDefinition)(Sub(f)
                                                                                f.lstActions.SelectedIndex = 4
                                                                                f.cmdActionHinzufügen.PerformClick()
+                                                                               f.cmdActionHinzufügen.PerformClick()
                                                                                f.OK_Button.PerformClick()
-                                                                           End Sub), DialogAnswerer.Type(Answer), DialogAnswerer.Click(Answer))
+                                                                           End Sub), DialogAnswerer.Type(Answer & "1"), DialogAnswerer.Type(Answer & "2"), DialogAnswerer.Click(Answer))
                 Main.ActionsZuMehrerenDefinitionenHinzufügenToolStripMenuItem.PerformClick()
             End Using
         Next
         Assert.Equal({"A"}, DefinitionManager.Definitions(0).Output.Select(Function(a) a.AdditionalInformation))
-        Assert.Equal({"Yes", "B", "No"}, DefinitionManager.Definitions(1).Output.Select(Function(a) a.AdditionalInformation))
+        Assert.Equal({"Yes1", "Yes2", "B", "No1", "No2"}, DefinitionManager.Definitions(1).Output.Select(Function(a) a.AdditionalInformation))
         Assert.Equal("Mehrere Aktionen", Main.lstDefinitions.Items(1).SubItems(1).Text)
         Assert.True(DefinitionManager.DefinitionListHasChanged)
     End Sub

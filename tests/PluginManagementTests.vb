@@ -21,6 +21,8 @@ Public Class PluginManagementTests
         UnloadPlugins()
         LoadPlugins()
         Dim List = OpenPluginList(OpenMainForm())
+        ' A click in the check-box column below the items, with no item selected, changes nothing.
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(List.lstPlugins, {New MouseEventArgs(MouseButtons.Left, 1, 5, List.lstPlugins.Height - 5, 0)})
         Assert.Equal({"Abwechselnd - OutHandler 203", "X10 Fernbedienung - Input 2", "X10Receiver.NET Input - Input 1", "X10Receiver.NET Output - Output 11"}, List.lstPlugins.Items.Cast(Of Object).Select(Function(p) p.ToString))
         Assert.Equal({False, True, True, True}, Enumerable.Range(0, 4).Select(Function(i) List.lstPlugins.GetItemChecked(i)))
         List.lstPlugins.SelectedIndex = Row(List, RemoteID)
@@ -38,11 +40,17 @@ Public Class PluginManagementTests
         AddDefinitions(NewDefinition(RemoteID, 1, MsgBoxAction("A")), NewDefinition(1, 0, MsgBoxAction("B")))
         Dim Main = OpenMainForm()
         Dim List = OpenPluginList(Main)
-        Using Answers As New DialogAnswerer(DialogAnswerer.Click("Yes"), DialogAnswerer.Click("OK"), DialogAnswerer.Click("Yes"), DialogAnswerer.Click("Yes"), DialogAnswerer.Click("OK"))
+        Using Answers As New DialogAnswerer(DialogAnswerer.Click("Yes"), DialogAnswerer.Click("OK"), DialogAnswerer.Click("Yes"), DialogAnswerer.Click("No"),
+                                            DialogAnswerer.Click("Yes"), DialogAnswerer.Click("Yes"), DialogAnswerer.Click("OK"))
             List.lstPlugins.SetItemChecked(Row(List, 11), False)
             Assert.Contains("letzte aktive Outputplugin", Answers.Texts(1))
+            Assert.True(List.lstPlugins.GetItemChecked(Row(List, 11)))
+            ' No to the question about the definitions keeps the plugin, also for the next start.
             List.lstPlugins.SetItemChecked(Row(List, RemoteID), False)
             Assert.Contains("von 1 Definitionen benötigt", Answers.Texts(3))
+            Assert.Equal("", Settings.Setting("DeactivatedPlugins"))
+            Assert.True(List.lstPlugins.GetItemChecked(Row(List, RemoteID)))
+            List.lstPlugins.SetItemChecked(Row(List, RemoteID), False)
         End Using
         Assert.True(PluginManager.OutputPlugins.Contains(11))
         Assert.Equal(RemoteID, DefinitionManager.InactiveDefinitions.Single().Input.PluginID)

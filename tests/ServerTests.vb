@@ -94,6 +94,25 @@ Public Class ServerTests
             Main.AufAktualisierungenPrüfenToolStripMenuItem.PerformClick()
             Assert.Equal({"Downloadfehler beim Update."}, Answers.Texts)
         End Using
+        ' A newer Updater.exe that the server does not have is an error the user is shown.
+        StartServer()
+        Using Answers As New DialogAnswerer(DialogAnswerer.Work(Of frmException)(Sub(f) f.OK_Button.PerformClick()))
+            Assert.False(modUpdate.DownloadToCache(New List(Of String) From {"Updater.exe"}))
+        End Using
+    End Sub
+
+    <Fact> Public Sub PluginDownloaderReportsAFailedDownload()
+        WriteDll(Path.Combine(ServerFolder, "Neu.dll"), "1.0.0.0")
+        StartServer()
+        Using Downloader As New frmPluginDownloader
+            Downloader.Show()
+            Downloader.lstRemotePlugins.SelectedItem = "Neu.dll"
+            Server.Kill() : Server.WaitForExit() : Server = Nothing
+            Using Answers As New DialogAnswerer(DialogAnswerer.Click("OK"))
+                Downloader.cmdDownload.PerformClick()
+                Assert.Equal({"Fehler beim Herunterladen!"}, Answers.Texts)
+            End Using
+        End Using
     End Sub
 
     <Fact> Public Sub NoNewerFileMeansNoUpdates()

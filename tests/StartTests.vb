@@ -20,6 +20,14 @@ Public Class StartTests
         Assert.False(LoadPlugins())
     End Sub
 
+    <Fact> Public Sub LogThatCannotBeWrittenIsReported()
+        ProgramManagment.LogFile = Folder
+        Using Answers As New DialogAnswerer(DialogAnswerer.Click("OK"))
+            ProgramManagment.Log("Eintrag")
+            Assert.StartsWith("Auf die Datei", Answers.Texts(0))
+        End Using
+    End Sub
+
     <Fact> Public Sub RaisedEventRunsOnlyTheMatchingDefinitions()
         Dim Other = NewDefinition(RemoteID, 1, MsgBoxAction("andere AddInfo"))
         Other.Input.AdditionalInformation = "A"
