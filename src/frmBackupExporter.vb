@@ -46,8 +46,8 @@ Public Class frmBackupExporter
                 For Each file As FileInfo In lstDefLists.CheckedItems
                     filee.WriteLine("FileName=" & file.Name)
                     Using filex As New StreamReader(file.FullName, System.Text.Encoding.Unicode)
-                        ' Stream length in bytes halved, because UTF-16 uses two bytes per character; a
-                        ' 200-byte file gives Size=100.
+                        ' Stream length in bytes halved, because UTF-16 uses two bytes per
+                        ' character; a 200-byte file gives Size=100.
                         filee.WriteLine("Size=" & filex.BaseStream.Length / 2)
                         filee.Write(filex.ReadToEnd)
                         filee.WriteLine()

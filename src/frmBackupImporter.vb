@@ -44,97 +44,93 @@ Public Class frmBackupImporter
         Else
             FileName = fod.FileName
         End If
-        Dim sw As New StreamReader(FileName, System.Text.Encoding.Default)
-        Dim s As String = sw.ReadLine
-        If Not s.StartsWith("BackupTime=") Then
-            MessageBox.Show("Datei fehlerhaft! (BackupTime erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            sw.Close()
-            Return
-        Else
-            Dim dt As DateTime
-            ' Substring(11) drops "BackupTime=". The value is a Windows file time, shown in local
-            ' time.
-            dt = DateTime.FromFileTime(CLng(s.Substring(11)))
-            txtBackupzeit.Text = dt.ToLongDateString & " " & dt.ToLongTimeString
-        End If
-        s = sw.ReadLine
-        If Not s.StartsWith("BackupFiles=") Then
-            MessageBox.Show("Datei fehlerhaft! (BackupFileList erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            sw.Close()
-            Return
-        End If
-        ' Substring(12) drops "BackupFiles=". Empty entries, such as one after a trailing "&", are
-        ' skipped.
-        For Each BackupFile As String In s.Substring(12).Split("&"c)
-            If BackupFile <> "" Then
-                ' An item starts checked only when no file of that name exists yet, so the default
-                ' selection overwrites nothing.
-                lstDefLists.Items.Add(BackupFile, Not New FileInfo(ProgramManagment.SettingsFolder & "\" & BackupFile).Exists)
+        Using sw As New StreamReader(FileName, System.Text.Encoding.Default)
+            Dim s As String = sw.ReadLine
+            If Not s.StartsWith("BackupTime=") Then
+                MessageBox.Show("Datei fehlerhaft! (BackupTime erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            Else
+                Dim dt As DateTime
+                ' Substring(11) drops "BackupTime=". The value is a Windows file time, shown in
+                ' local time.
+                dt = DateTime.FromFileTime(CLng(s.Substring(11)))
+                txtBackupzeit.Text = dt.ToLongDateString & " " & dt.ToLongTimeString
             End If
-        Next
-        sw.Close()
+            s = sw.ReadLine
+            If Not s.StartsWith("BackupFiles=") Then
+                MessageBox.Show("Datei fehlerhaft! (BackupFileList erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
+            ' Substring(12) drops "BackupFiles=". Empty entries, such as one after a trailing "&",
+            ' are skipped.
+            For Each BackupFile As String In s.Substring(12).Split("&"c)
+                If BackupFile <> "" Then
+                    ' An item starts checked only when no file of that name exists yet, so the
+                    ' default selection overwrites nothing.
+                    lstDefLists.Items.Add(BackupFile, Not New FileInfo(ProgramManagment.SettingsFolder & "\" & BackupFile).Exists)
+                End If
+            Next
+        End Using
     End Sub
 
     Private Sub cmdImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImport.Click
-        Dim sw As New StreamReader(FileName, System.Text.Encoding.Unicode, False)
-        sw.ReadLine() '1. Zeile lesen, geht in Daten gleich weiter
-        sw.ReadLine() '2. Zeile überspringen
-        ' Every section is read, checked or not, because sections follow each other and must be
-        ' consumed to reach the next.
-        For i = 1 To lstDefLists.Items.Count
-            Dim DateiName As String = sw.ReadLine
-            ' One line that is not FileName= may come before the FileName= line.
-            If Not DateiName.StartsWith("FileName=") Then DateiName = sw.ReadLine()
-            If Not DateiName.StartsWith("FileName=") Then
-                MessageBox.Show("Datei fehlerhaft! (Filename erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                sw.Close()
-                Return
-            Else
-                DateiName = DateiName.Substring(9)
-                Dim s As String = sw.ReadLine()
-                If Not s.StartsWith("Size=") Then
-                    MessageBox.Show("Datei fehlerhaft! (FileSize ertwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    sw.Close()
+        Using sw As New StreamReader(FileName, System.Text.Encoding.Unicode, False)
+            sw.ReadLine() '1. Zeile lesen, geht in Daten gleich weiter
+            sw.ReadLine() '2. Zeile überspringen
+            ' Every section is read, checked or not, because sections follow each other and must be
+            ' consumed to reach the next.
+            For i = 1 To lstDefLists.Items.Count
+                Dim DateiName As String = sw.ReadLine
+                ' One line that is not FileName= may come before the FileName= line.
+                If Not DateiName.StartsWith("FileName=") Then DateiName = sw.ReadLine()
+                If Not DateiName.StartsWith("FileName=") Then
+                    MessageBox.Show("Datei fehlerhaft! (Filename erwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return
                 Else
-                    ' Reads Size minus one characters. For example, Size=101 gives a 100-element
-                    ' array and reads 100 characters.
-                    Dim FileSize As Integer = CInt(s.Substring(5)) - 1
-                    Dim FileDat(FileSize - 1) As Char
-                    sw.Read(FileDat, 0, FileSize)
-                    If lstDefLists.CheckedItems.Contains(DateiName) Then
-                        Dim dest As New FileInfo(ProgramManagment.SettingsFolder & "\" & DateiName)
-                        ' A name that resolves outside the settings folder is skipped. Its data
-                        ' was already read, so the next section still lines up.
-                        If Not IsInSettingsFolder(dest.FullName) Then
-                            MessageBox.Show("Datei fehlerhaft! (ungültiger Dateiname: " & DateiName & ")", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Continue For
-                        End If
-                        Try
-                            If dest.Exists Then dest.Delete()
-                        Catch ex As IO.IOException
-                            MsgBox("Der Importvorgang konnte für " & DateiName & " nicht ausgeführt werden, weil die Datei " & _
-                                        dest.FullName & " nicht gelöscht werden konnte.")
-                            Continue For
-                        Catch ex As UnauthorizedAccessException
-                            Dim prx As Process = Process.Start(ProgramManagment.ProgramFolder & "\Updater.exe", "-deletefile " & dest.FullName)
-                            ' Waits at most 6 seconds. Refresh is needed because FileInfo caches
-                            ' Exists.
-                            prx.WaitForExit(6000)
-                            dest.Refresh()
-                            If Not prx.HasExited OrElse dest.Exists Then
-                                MessageBox.Show("Es wurde versucht, die Datei " & dest.Name & " zu löschen. Leider ist dieser Versuch nicht gelungen. Bitte löschen Sie die Datei manuell und starten Sie den Import dann erneut: " & dest.FullName)
+                    DateiName = DateiName.Substring(9)
+                    Dim s As String = sw.ReadLine()
+                    If Not s.StartsWith("Size=") Then
+                        MessageBox.Show("Datei fehlerhaft! (FileSize ertwartet)", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Return
+                    Else
+                        ' Reads Size minus one characters. For example, Size=101 gives a 100-element
+                        ' array and reads 100 characters.
+                        Dim FileSize As Integer = CInt(s.Substring(5)) - 1
+                        Dim FileDat(FileSize - 1) As Char
+                        sw.Read(FileDat, 0, FileSize)
+                        If lstDefLists.CheckedItems.Contains(DateiName) Then
+                            Dim dest As New FileInfo(ProgramManagment.SettingsFolder & "\" & DateiName)
+                            ' A name that resolves outside the settings folder is skipped. Its data
+                            ' was already read, so the next section still lines up.
+                            If Not IsInSettingsFolder(dest.FullName) Then
+                                MessageBox.Show("Datei fehlerhaft! (ungültiger Dateiname: " & DateiName & ")", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Continue For
                             End If
-                        End Try
-                        Dim sw2 As New StreamWriter(dest.FullName, False, System.Text.Encoding.Unicode)
-                        sw2.Write(FileDat)
-                        sw2.Close()
+                            Try
+                                If dest.Exists Then dest.Delete()
+                            Catch ex As IO.IOException
+                                MsgBox("Der Importvorgang konnte für " & DateiName & " nicht ausgeführt werden, weil die Datei " & _
+                                            dest.FullName & " nicht gelöscht werden konnte.")
+                                Continue For
+                            Catch ex As UnauthorizedAccessException
+                                Dim prx As Process = Process.Start(ProgramManagment.ProgramFolder & "\Updater.exe", "-deletefile " & dest.FullName)
+                                ' Waits at most 6 seconds. Refresh is needed because FileInfo caches
+                                ' Exists.
+                                prx.WaitForExit(6000)
+                                dest.Refresh()
+                                If Not prx.HasExited OrElse dest.Exists Then
+                                    MessageBox.Show("Es wurde versucht, die Datei " & dest.Name & " zu löschen. Leider ist dieser Versuch nicht gelungen. Bitte löschen Sie die Datei manuell und starten Sie den Import dann erneut: " & dest.FullName)
+                                    Continue For
+                                End If
+                            End Try
+                            Dim sw2 As New StreamWriter(dest.FullName, False, System.Text.Encoding.Unicode)
+                            sw2.Write(FileDat)
+                            sw2.Close()
+                        End If
                     End If
                 End If
-            End If
-        Next
-        sw.Close()
+            Next
+        End Using
         Me.Close()
     End Sub
 
