@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Ein Plugin in der Liste zur Verwendung in Definitionen
 ''' </summary>
-Public Class PluginInList2
+Public Class PluginNameInList
     Inherits PluginInList
     ''' <summary>
     ''' Same data as the base class, but the list text is only the plugin name.

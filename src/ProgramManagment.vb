@@ -105,8 +105,8 @@ Friend Module ProgramManagment
 
             BeendenButton = New ToolStripMenuItem("X10Receiver.NET &beenden")
             WiederherstellenButton = New ToolStripMenuItem("&Wiederherstellen/Ausblenden")
-            Dim BeendenMitOKonoff As New ContextMenuStrip
-            With BeendenMitOKonoff
+            Dim TrayMenu As New ContextMenuStrip
+            With TrayMenu
                 .Items.AddRange(New System.Windows.Forms.ToolStripItem() {WiederherstellenButton, New ToolStripSeparator, BeendenButton})
             End With
 
@@ -117,7 +117,7 @@ Friend Module ProgramManagment
                 If Not InstanceID = 0 Then
                     .Text &= " - Instance " & CStr(InstanceID - 1)
                 End If
-                .ContextMenuStrip = BeendenMitOKonoff
+                .ContextMenuStrip = TrayMenu
                 .Visible = True
             End With
             TrayIconDoubleClick = Settings.GetSettingWithDefault("TrayIconDoubleClick", False)
@@ -201,19 +201,19 @@ DefinitionLoadCompleted:
 
         RestartAfterProgramEnd = AndRestart
 
-        ' When the list has changed, the window closes at once and ProgramEnd2 runs later as the
+        ' When the list has changed, the window closes at once and FinishProgramEnd runs later as the
         ' callback with the user's answer.
         If DefinitionListHasChanged Then 'Definitionsliste speichern?
             If Not MainForm Is Nothing Then
                 MainForm.CloseAfterFadeOut = 1
                 MainForm.Close()
             End If
-            GetMsgBox("Wollen Sie die aktuelle Definitionsliste speichern?", "Speichern?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, AddressOf ProgramEnd2)
+            GetMsgBox("Wollen Sie die aktuelle Definitionsliste speichern?", "Speichern?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, AddressOf FinishProgramEnd)
         Else
             If MainForm Is Nothing Then
-                ProgramEnd2(MsgBoxResult.Ignore)
+                FinishProgramEnd(MsgBoxResult.Ignore)
             Else
-                ' On the fade-out path ProgramEnd2 is not called here. The value handed to
+                ' On the fade-out path FinishProgramEnd is not called here. The value handed to
                 ' CloseAfterFadeOut decides what happens when the fade-out finishes.
                 If MainForm.Visible Then
                     MainForm.CloseAfterFadeOut = If(DefinitionListHasChanged, 1, 2)
@@ -221,7 +221,7 @@ DefinitionLoadCompleted:
                 Else
                     MainForm.CloseAfterFadeOut = 1
                     MainForm.Close()
-                    ProgramEnd2(MsgBoxResult.Ignore)
+                    FinishProgramEnd(MsgBoxResult.Ignore)
                 End If
             End If
         End If
@@ -231,7 +231,7 @@ DefinitionLoadCompleted:
     ''' tray icon, then save settings last. Any result other than Yes skips saving the definition
     ''' list.
     ''' </summary>
-    Friend Sub ProgramEnd2(ByVal Result As MsgBoxResult)
+    Friend Sub FinishProgramEnd(ByVal Result As MsgBoxResult)
         If Result = MsgBoxResult.Yes Then DefinitionManager.SaveDefinitionList(ActiveDefinitionList)
         UnloadPlugins()
         DestroyHosts()
@@ -323,10 +323,10 @@ DefinitionLoadCompleted:
             ShowHideMainForm()
         End If
     End Sub
-    Private Sub X10ReceiverNETbeendenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenButton.Click
+    Private Sub BeendenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenButton.Click
         ProgramEnd(False)
     End Sub
-    Private Sub WiederherstellenAusblendenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles WiederherstellenButton.Click
+    Private Sub WiederherstellenButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles WiederherstellenButton.Click
         ShowHideMainForm()
     End Sub
 #End Region

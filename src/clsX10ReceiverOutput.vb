@@ -70,11 +70,11 @@ Public Class clsX10ReceiverOutput
                 End If
                 Return True
             Case 14
-                Dim sic As New frmInfowichtigkeit
+                Dim dlgInfowichtigkeit As New frmInfowichtigkeit
                 ' The form edits the action itself and is expected to write the numeric importance
                 ' into AdditionalInformation, which ExecuteAction parses with CInt.
-                sic.foraction = TheAction
-                Return sic.ShowDialog = Windows.Forms.DialogResult.OK
+                dlgInfowichtigkeit.foraction = TheAction
+                Return dlgInfowichtigkeit.ShowDialog = Windows.Forms.DialogResult.OK
             Case 16
                 TheAction.AdditionalInformation = InputBox("Bitte geben Sie die Meldung ein, die ausgegeben werden soll", "Sprechblase", IIf(TheAction.AdditionalInformation = "", "www.homecontrol.example", TheAction.AdditionalInformation))
                 If TheAction.AdditionalInformation = "" Then Exit Function

@@ -14,13 +14,13 @@ Public Class frmBackupImporter
         If MessageBox.Show("Achtung! Wenn Sie den Vorgang fortsetzen, werden alle bereits vorhandenen Definitionslisten, die in der Backupdatei ebenfalls vorhanden sind, überschrieben! Wollen Sie wirklich fortfahren?", _
                            "Achtung", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.No Then
             If lstDefLists.Items.Count = 0 Then Return
-            ' While pr is set, ItemCheck skips its per-file overwrite prompt, because the warning
+            ' While CheckingAll is set, ItemCheck skips its per-file overwrite prompt, because the warning
             ' above already covers every file.
-            pr = True
+            CheckingAll = True
             For i = 0 To lstDefLists.Items.Count - 1
                 lstDefLists.SetItemChecked(i, True)
             Next i
-            pr = False
+            CheckingAll = False
         End If
     End Sub
 
@@ -146,12 +146,12 @@ Public Class frmBackupImporter
         Me.Close()
     End Sub
 
-    Private pr As Boolean = False
+    Private CheckingAll As Boolean = False
 
     Private Sub lstDefLists_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lstDefLists.ItemCheck
         ' Only checking a file that already exists asks for confirmation. Answering No sets
         ' NewValue to Unchecked, which cancels the check.
-        If e.NewValue = CheckState.Checked AndAlso Not pr AndAlso New FileInfo(ProgramManagment.SettingsFolder & "\" & lstDefLists.Items(e.Index)).Exists Then
+        If e.NewValue = CheckState.Checked AndAlso Not CheckingAll AndAlso New FileInfo(ProgramManagment.SettingsFolder & "\" & lstDefLists.Items(e.Index)).Exists Then
             If MessageBox.Show("Sind Sie sicher, dass Sie die bereits vorhandene Datei " & lstDefLists.Items(e.Index) & " ersetzen wollen?", "Datei existiert bereits!", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 e.NewValue = CheckState.Unchecked
             End If

@@ -118,7 +118,7 @@ Public Class frmDefinition
         ' Without a handler, optHandlerOff stays checked from the designer default.
         If TheDef.OutputHandler IsNot Nothing Then OutputHandlerNeuEinlesen()
         CareAbout = EnumPluginType.All
-        OutputNeuEinesen()
+        OutputNeuEinlesen()
         Try
             ' Only output selections are restored, so the list positions chosen from the edited
             ' definition's input and handler are kept.
@@ -241,7 +241,7 @@ Public Class frmDefinition
     Private Sub FillInputList()
         Dim InputPlugin As IInput
         For Each InputPlugin In PluginManager.InputPlugins
-            lstInputPlugins.Items.Add(New PluginInList2(InputPlugin))
+            lstInputPlugins.Items.Add(New PluginNameInList(InputPlugin))
         Next
         ' Selecting index 0 fills lstEvents for the first plugin through SelectedIndexChanged.
         lstInputPlugins.SelectedIndex = 0
@@ -326,7 +326,7 @@ Public Class frmDefinition
         If PluginManager.OutputHandlingPlugins.Count > 0 Then
             Dim OutHandPlugin As IOutputHandling
             For Each OutHandPlugin In PluginManager.OutputHandlingPlugins
-                lstOutputHandlers.Items.Add(New PluginInList2(OutHandPlugin))
+                lstOutputHandlers.Items.Add(New PluginNameInList(OutHandPlugin))
             Next
         Else
             TheDef.OutputHandler = New StrucOutputHandler
@@ -405,7 +405,7 @@ Public Class frmDefinition
     Private Sub FillOutputList()
         Dim OutputPlugin As IOutput
         For Each OutputPlugin In PluginManager.OutputPlugins
-            lstOutputPlugins.Items.Add(New PluginInList2(OutputPlugin))
+            lstOutputPlugins.Items.Add(New PluginNameInList(OutputPlugin))
         Next
         lstOutputPlugins.SelectedIndex = 0
     End Sub
@@ -507,7 +507,7 @@ Public Class frmDefinition
         End If
     End Sub
 
-    Private Sub OutputNeuEinesen()
+    Private Sub OutputNeuEinlesen()
         ' This rebuilds the list from TheDef.Output in order, restoring the parallel-index rule.
         lstAddedActions.Items.Clear()
         Dim Currentaction As StrucAction

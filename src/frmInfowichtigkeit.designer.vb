@@ -31,7 +31,7 @@ Partial Class frmInfowichtigkeit
         Me.optNurWichtBestätigungen = New System.Windows.Forms.RadioButton
         Me.optWichtiges = New System.Windows.Forms.RadioButton
         Me.optFehler = New System.Windows.Forms.RadioButton
-        Me.optSChwereFEhler = New System.Windows.Forms.RadioButton
+        Me.optSchwereFehler = New System.Windows.Forms.RadioButton
         Me.optNichts = New System.Windows.Forms.RadioButton
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
@@ -122,15 +122,15 @@ Partial Class frmInfowichtigkeit
         Me.optFehler.Text = "Nur Fehler anzeigen"
         Me.optFehler.UseVisualStyleBackColor = True
         '
-        'optSChwereFEhler
+        'optSchwereFehler
         '
-        Me.optSChwereFEhler.AutoSize = True
-        Me.optSChwereFEhler.Location = New System.Drawing.Point(12, 127)
-        Me.optSChwereFEhler.Name = "optSChwereFEhler"
-        Me.optSChwereFEhler.Size = New System.Drawing.Size(163, 17)
-        Me.optSChwereFEhler.TabIndex = 6
-        Me.optSChwereFEhler.Text = "Nur schwere Fehler anzeigen"
-        Me.optSChwereFEhler.UseVisualStyleBackColor = True
+        Me.optSchwereFehler.AutoSize = True
+        Me.optSchwereFehler.Location = New System.Drawing.Point(12, 127)
+        Me.optSchwereFehler.Name = "optSchwereFehler"
+        Me.optSchwereFehler.Size = New System.Drawing.Size(163, 17)
+        Me.optSchwereFehler.TabIndex = 6
+        Me.optSchwereFehler.Text = "Nur schwere Fehler anzeigen"
+        Me.optSchwereFehler.UseVisualStyleBackColor = True
         '
         'optNichts
         '
@@ -150,7 +150,7 @@ Partial Class frmInfowichtigkeit
         Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(224, 212)
         Me.Controls.Add(Me.optNichts)
-        Me.Controls.Add(Me.optSChwereFEhler)
+        Me.Controls.Add(Me.optSchwereFehler)
         Me.Controls.Add(Me.optFehler)
         Me.Controls.Add(Me.optWichtiges)
         Me.Controls.Add(Me.optNurWichtBestätigungen)
@@ -178,7 +178,7 @@ Partial Class frmInfowichtigkeit
     Friend WithEvents optNurWichtBestätigungen As System.Windows.Forms.RadioButton
     Friend WithEvents optWichtiges As System.Windows.Forms.RadioButton
     Friend WithEvents optFehler As System.Windows.Forms.RadioButton
-    Friend WithEvents optSChwereFEhler As System.Windows.Forms.RadioButton
+    Friend WithEvents optSchwereFehler As System.Windows.Forms.RadioButton
     Friend WithEvents optNichts As System.Windows.Forms.RadioButton
 
 End Class

@@ -25,7 +25,7 @@ Public Class frmInfowichtigkeit
             Case optFehler.Checked
                 foraction.AdditionalInformation = Information.NURFEHLER
                 foraction.Description = "Infowichtigkeit ändern: Nur Fehler"
-            Case optSChwereFEhler.Checked
+            Case optSchwereFehler.Checked
                 foraction.AdditionalInformation = Information.NURSCHWERERFEHLER
                 foraction.Description = "Infowichtigkeit ändern: Nur schwere Fehler"
             Case optNichts.Checked

@@ -56,7 +56,7 @@ Partial Public Class frmMain
                 ProgramManagment.MainFormHasClosed()
             Case 2 ' real end
                 ProgramManagment.MainFormHasClosed()
-                ProgramEnd2(vbIgnore) ' this is important!
+                FinishProgramEnd(vbIgnore) ' this is important!
         End Select
     End Sub
 
@@ -711,7 +711,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub LannozodeBesuchenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LannozodevuBesuchenToolStripMenuItem.Click
+    Private Sub LannozodevuBesuchenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LannozodevuBesuchenToolStripMenuItem.Click
         Try
             Process.Start("http://www.product.example/")
         Catch

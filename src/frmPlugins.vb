@@ -3,7 +3,7 @@ Imports X10Interfaces
 Public Class frmPlugins
 
     Private OfferRestart As Boolean
-    Private pr As Boolean
+    Private Filling As Boolean
     Private PluginStateAlreadyChanged As Boolean
 
     Private Sub cmdSchließen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSchließen.Click
@@ -25,7 +25,7 @@ Public Class frmPlugins
     End Sub
 
     Private Sub FillLists()
-        pr = True
+        Filling = True
         For Each Plugin As IInput In InputPlugins
             lstPlugins.Items.Add(New PluginInList(Plugin), True)
         Next
@@ -48,7 +48,7 @@ Public Class frmPlugins
                 lstPlugins.Items.Add(New PluginInList(NewPluginInfo), False)
             End If
         Next
-        pr = False
+        Filling = False
     End Sub
 
     Private Sub cmdOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOptions.Click
@@ -67,8 +67,8 @@ Public Class frmPlugins
 
     Private Sub lstPlugins_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lstPlugins.ItemCheck
         ' While FillLists runs, adding pre-checked items would raise ItemCheck, so the activation
-        ' and deactivation prompts are skipped until pr is cleared again.
-        If pr = True Then Exit Sub
+        ' and deactivation prompts are skipped until Filling is cleared again.
+        If Filling = True Then Exit Sub
         ' The checkbox-area click has already toggled this item. Any further check change before
         ' MouseUp is undone, so one click gives only one change.
         If PluginStateAlreadyChanged = True Then

@@ -53,9 +53,9 @@ Public Module modUpdate
         End If
 
         'Download updateList'
-        Dim Hashe As String = Now.ToFileTime.ToString
+        Dim TimeStamp As String = Now.ToFileTime.ToString
         Try
-            WC.DownloadFile("http://v1.updates.example/plugins/update.php?Version=" & ActualVersionInfo.FilePrivatePart & "&Now=" & Hashe, updateFilePath)
+            WC.DownloadFile("http://v1.updates.example/plugins/update.php?Version=" & ActualVersionInfo.FilePrivatePart & "&Now=" & TimeStamp, updateFilePath)
         Catch ex As Exception
 
             Log("DOWNLOAD ERROR during update:" & vbNewLine & frmException.GetLongExString(ex))
