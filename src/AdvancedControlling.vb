@@ -179,7 +179,7 @@ Public Class AdvancedControlling
     ''' <summary>
     ''' Shows Plugin Options
     ''' </summary>
-    ''' <param name="PluginID">ID del PlugIn</param>
+    ''' <param name="PluginID">ID of the plugin</param>
     ''' <returns>Wether it was possible to display the options. False if PluginID was invalid OR / AND Plugin does not offer Option</returns>
     Public Function OpenPluginOptions(ByVal PluginID As Integer) As Boolean Implements X10Interfaces.IAdvancedControlling.OpenPluginOptions
         ' The ID is checked first, so Item is never reached for an unknown plugin.

@@ -91,7 +91,7 @@ Module DefinitionManager
         'Das Xml-file anlegen
         Dim XMLer As XmlTextWriter
         Try
-            XMLer = New XmlTextWriter(ActiveDefinitionList, System.Text.Encoding.Unicode)
+            XMLer = New XmlTextWriter(ToPath, System.Text.Encoding.Unicode)
         Catch ex As UnauthorizedAccessException
             'Falls die Datei übrigens mit Adminrechten erstellt wurde, kann sie ohne solche u.U. auch nicht überschrieben werden.
             'In dem Fall zuerst versuchen, die Datei zu löschen und dann erneut abspeichern...
@@ -108,7 +108,7 @@ Module DefinitionManager
                 Exit Sub
             Else
                 'Datei neu anlegen
-                XMLer = New XmlTextWriter(ActiveDefinitionList, System.Text.Encoding.Unicode)
+                XMLer = New XmlTextWriter(ToPath, System.Text.Encoding.Unicode)
             End If
         End Try
 
@@ -150,22 +150,22 @@ Module DefinitionManager
     Private Sub WriteDefinitionList(ByVal TheList As Collection(Of StrucDefinition), ByVal XMLer As XmlTextWriter)
         'Speichert die Definitionen, die über den Collection-Parameter angegeben werden
         With XMLer
-            For Each TheDefinitionen As StrucDefinition In TheList
+            For Each TheDefinition As StrucDefinition In TheList
                 'Startnode für eine Definition
                 .WriteStartElement("Definition")
 
                 'InputAttribute schreiben
                 .WriteStartElement("Input")
-                .WriteAttributeString("PluginID", CStr(TheDefinitionen.Input.PluginID))
-                .WriteAttributeString("EventID", CStr(TheDefinitionen.Input.EventID))
-                .WriteAttributeString("AdditionalInformation", TheDefinitionen.Input.AdditionalInformation)
-                .WriteAttributeString("Description", TheDefinitionen.Input.Description)
+                .WriteAttributeString("PluginID", CStr(TheDefinition.Input.PluginID))
+                .WriteAttributeString("EventID", CStr(TheDefinition.Input.EventID))
+                .WriteAttributeString("AdditionalInformation", TheDefinition.Input.AdditionalInformation)
+                .WriteAttributeString("Description", TheDefinition.Input.Description)
                 ' CStr writes "True" or "False", which CBool reads back on load.
-                .WriteAttributeString("DontCompareAddInfo", CStr(TheDefinitionen.Input.DontCompareAddInfo))
+                .WriteAttributeString("DontCompareAddInfo", CStr(TheDefinition.Input.DontCompareAddInfo))
                 .WriteEndElement()
 
                 'OutputAttribute schreiben
-                For Each TheAction As StrucAction In TheDefinitionen.Output
+                For Each TheAction As StrucAction In TheDefinition.Output
                     .WriteStartElement("Output")
                     .WriteAttributeString("PluginID", CStr(TheAction.PluginID))
                     .WriteAttributeString("ActionID", CStr(TheAction.ActionID))
@@ -175,12 +175,12 @@ Module DefinitionManager
                 Next
 
                 'OutputhandlingAttribute schreiben
-                If Not TheDefinitionen.OutputHandler Is Nothing Then
+                If Not TheDefinition.OutputHandler Is Nothing Then
                     ' The element is optional; when it is absent the loaded definition has no
                     ' OutputHandler and its actions run directly.
                     .WriteStartElement("OutputHandler")
-                    .WriteAttributeString("PluginID", CStr(TheDefinitionen.OutputHandler.PluginID))
-                    .WriteAttributeString("AdditionalInformation", TheDefinitionen.OutputHandler.AdditionalInformation)
+                    .WriteAttributeString("PluginID", CStr(TheDefinition.OutputHandler.PluginID))
+                    .WriteAttributeString("AdditionalInformation", TheDefinition.OutputHandler.AdditionalInformation)
                     .WriteEndElement()
                 End If
 
@@ -222,7 +222,6 @@ Module DefinitionManager
                                     'Falls eine neue Definition angehangen wird, so wird zuerst die alte in die Liste geschrieben
                                     If Not TempDefinition Is Nothing Then
                                         LoadDefinitionToList(TempDefinition)
-                                        TempDefinition = New StrucDefinition
                                     End If
                                     TempDefinition = New StrucDefinition
                                     TempDefinition.Output = New clsActionCollection
@@ -386,8 +385,8 @@ Module DefinitionManager
         SaveIfNeededAndAsk()
 
         'Neue Liste auswählen
-        Dim DatapicDialogo As OpenFileDialog = New OpenFileDialog()
-        With DatapicDialogo
+        Dim ListDialog As OpenFileDialog = New OpenFileDialog()
+        With ListDialog
             .DefaultExt = "*.x10Rec"
             .Filter = "X10Receiver.Net Definitionslisten|*.x10Rec"
             .InitialDirectory = ProgramManagment.SettingsFolder
@@ -405,8 +404,8 @@ Module DefinitionManager
         'Fragen, ob die vorige Liste gespeichert werden soll
         SaveIfNeededAndAsk()
 
-        Dim DatapicDialogo As SaveFileDialog = New SaveFileDialog
-        With DatapicDialogo
+        Dim ListDialog As SaveFileDialog = New SaveFileDialog
+        With ListDialog
             .DefaultExt = "*.x10Rec"
             .Filter = "X10Receiver.Net Definitionslisten|*.x10Rec"
             .InitialDirectory = ProgramManagment.SettingsFolder
@@ -428,12 +427,12 @@ Module DefinitionManager
 
     'Speichert die Definitionsliste unter einem neuen Namen
     Public Sub SaveDefinitionListAs()
-        Dim DatapicDialogo As SaveFileDialog = New SaveFileDialog()
+        Dim ListDialog As SaveFileDialog = New SaveFileDialog()
 
         'Fragen, ob die vorige Liste gespeichert werden soll
         SaveIfNeededAndAsk()
 
-        With DatapicDialogo
+        With ListDialog
             .DefaultExt = "*.x10Rec"
             .Filter = "X10Receiver.Net Definitionslisten|*.x10Rec"
             .InitialDirectory = ProgramManagment.SettingsFolder

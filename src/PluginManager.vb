@@ -198,13 +198,13 @@ Module PluginManager
             TheX10InputPlugin = New clsX10ReceiverInput
             TheX10InputPlugin.LoadPlugin(TheHost)
             InputPlugins.Add(TheX10InputPlugin)
-        ElseIf DeactPlugins.Contains("&1&") Then
+        Else
             AvailableDeactPlugins.Add(clsX10ReceiverInput.GetPluginInformation)
         End If
 
         If DeactPlugins.Contains("&11&") = False Then
             OutputPlugins.Add(New clsX10ReceiverOutput)
-        ElseIf DeactPlugins.Contains("&11&") Then
+        Else
             AvailableDeactPlugins.Add(clsX10ReceiverOutput.GetPluginInformation)
         End If
 
@@ -212,7 +212,7 @@ Module PluginManager
             Dim x As New clsOutHandlerAbwechselnd
             x.LoadPlugin(TheHost)
             OutputHandlingPlugins.Add(x)
-        ElseIf DeactPlugins.Contains("&203&") Then
+        Else
             AvailableDeactPlugins.Add(clsOutHandlerAbwechselnd.GetPluginInformation)
         End If
 

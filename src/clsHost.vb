@@ -17,7 +17,7 @@ Public Class clsHost : Implements X10Interfaces.IHost
     End Function
 
     ''' <summary>
-    ''' Returns an object from whose class more functions can be executed. Por ejemplo: Set an Input root to a certain value, thus triggering the according event.
+    ''' Returns an object from whose class more functions can be executed. For example: Set an Input root to a certain value, thus triggering the according event.
     ''' </summary>
     ''' <value>X10Interfaces.IAdvancedControlling</value>
     ''' <returns>IAdvancedControlling</returns>

@@ -10,7 +10,7 @@ Public Class frmOptions
     ''' Stays True while Load fills the controls, so the CheckedChanged handlers do not write the
     ''' loaded values back to the settings or the registry.
     ''' </summary>
-    Dim pr As Boolean = True
+    Dim Loading As Boolean = True
 
     Private Sub frmOptions_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Settings are saved only when the form closes, which includes closing through the plugin
@@ -24,9 +24,7 @@ Public Class frmOptions
             ' If the Run key is missing, OpenSubKey returns Nothing and the exception is
             ' swallowed, leaving autostart unchecked. IndexOf gives -1 when the value name is
             ' absent.
-            Dim testkey As Object = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run").GetValueNames()
-            testkey = Array.IndexOf(testkey, "X10Receiver.NET")
-            If testkey >= 0 Then
+            If Array.IndexOf(Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run").GetValueNames(), "X10Receiver.NET") >= 0 Then
                 chkAutorun.Checked = True
             End If
         Catch
@@ -39,12 +37,12 @@ Public Class frmOptions
         chkCloseMWandX10.Checked = Settings.Setting("CloseMWandX10")
 
         ' From here on, checkbox changes come from the user and are stored.
-        pr = False
+        Loading = False
 
     End Sub
 
     Private Sub chkFadeMain_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFadeMain.CheckedChanged
-        If pr = False Then
+        If Loading = False Then
             Settings.Setting("FadeMainForm") = chkFadeMain.Checked
             ' The main form may not exist yet, so the new fade setting is only pushed to it when
             ' it does.
@@ -83,7 +81,7 @@ Public Class frmOptions
     End Sub
 
     Private Sub chkAutorun_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutorun.CheckedChanged
-        If pr = False Then
+        If Loading = False Then
             With Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion")
                 ' Opened writable. The value name must match the one Load searches for, or the
                 ' checkbox will not reflect the entry.
@@ -106,28 +104,28 @@ Public Class frmOptions
     End Sub
 
     Private Sub chkShowAtStartup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowAtStartup.CheckedChanged
-        If pr = False Then
+        If Loading = False Then
             Settings.Setting("ShowAtStartup") = chkShowAtStartup.Checked
         End If
 
     End Sub
 
     Private Sub chkStartupUpdate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkStartupUpdate.CheckedChanged
-        If pr = False Then
+        If Loading = False Then
             Settings.Setting("StartupUpdate") = chkStartupUpdate.Checked
         End If
 
     End Sub
 
     Private Sub chkTrayDoubleClick_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTrayDoubleClick.CheckedChanged
-        If pr = False Then
+        If Loading = False Then
             Settings.Setting("TrayIconDoubleClick") = chkTrayDoubleClick.Checked
         End If
 
     End Sub
 
     Private Sub chkCloseMWandX10_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCloseMWandX10.CheckedChanged
-        If pr = False Then
+        If Loading = False Then
             Settings.Setting("CloseMWandX10") = chkCloseMWandX10.Checked
             If Not ProgramManagment.MainForm Is Nothing Then
                 ProgramManagment.MainForm.ShutDownOnExit = chkCloseMWandX10.Checked
