@@ -1,6 +1,6 @@
 Public Class frmDefTauscher 
 
-    Private App As New IO.DirectoryInfo(ProgramManagment.SettingsFolder)
+    Private ListFolder As New IO.DirectoryInfo(ProgramManagment.SettingsFolder)
     Private Downloader As New System.Net.WebClient
 
     Private Sub frmDefTauscher_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -8,7 +8,7 @@ Public Class frmDefTauscher
     End Sub
 
     Sub RefreshLocal()
-        Dim files As IO.FileInfo() = App.GetFiles("*.x10Rec", IO.SearchOption.TopDirectoryOnly)
+        Dim files As IO.FileInfo() = ListFolder.GetFiles("*.x10Rec", IO.SearchOption.TopDirectoryOnly)
         lstLokal.Items.Clear()
         For Each f As IO.FileInfo In files
             lstLokal.Items.Add(f.Name)
@@ -35,7 +35,7 @@ Public Class frmDefTauscher
         lstLokal.Text & _
         """ wirklich löschen?", "Wirklich löschen?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
         Try
-            FileIO.FileSystem.DeleteFile(App.FullName & "\" & lstLokal.Text)
+            FileIO.FileSystem.DeleteFile(ListFolder.FullName & "\" & lstLokal.Text)
             RefreshLocal()
         Catch ex As Exception
             MessageBox.Show("Fehler beim Löschen: " & ex.Message)

@@ -545,7 +545,7 @@ Partial Public Class frmMain
 
         dlgSelectDefs = New frmSelectDefinitions
 
-        liSelectedItems = dlgSelectDefs.GetSelectedDefIndecies("Bitte wählen Sie die entsprechenden Definitionen")
+        liSelectedItems = dlgSelectDefs.GetSelectedDefIndices("Bitte wählen Sie die entsprechenden Definitionen")
 
         ' Nothing is returned when the selection dialog is cancelled, and an empty list means
         ' nothing was chosen. Both cases end here.
@@ -573,7 +573,7 @@ Partial Public Class frmMain
 
         dlgSelectDefs = New frmSelectDefinitions
 
-        liSelectedItems = dlgSelectDefs.GetSelectedDefIndecies("Bitte wählen Sie die entsprechenden Definitionen")
+        liSelectedItems = dlgSelectDefs.GetSelectedDefIndices("Bitte wählen Sie die entsprechenden Definitionen")
 
         If liSelectedItems Is Nothing OrElse liSelectedItems.Count = 0 Then Exit Sub ' nothing interesting
 

@@ -102,12 +102,12 @@ Public Class frmPluginDownloader
             Dim l As String = wc.DownloadString("http://downloads.example/plugins/requireddlls.calculate.php?ForDLL=" & lstRemotePlugins.Text)
             If l = "none" Then Exit Try
             Dim s() As String = l.Split(","c)
-            Dim w As New List(Of String)
+            Dim MissingFiles As New List(Of String)
             For Each f As String In s
-                If Not IO.File.Exists(PluginFolder & f) Then w.Add(f)
+                If Not IO.File.Exists(PluginFolder & f) Then MissingFiles.Add(f)
             Next
-            If w.Count = 0 Then Exit Try
-            For Each f As String In w
+            If MissingFiles.Count = 0 Then Exit Try
+            For Each f As String In MissingFiles
                 If MessageBox.Show("Die folgende Datei wird von " & lstRemotePlugins.Text & " benötigt: " & vbNewLine & vbNewLine & f & vbNewLine & vbNewLine & "Wollen Sie sie ebenfalls herunterladen?", "Benötigte Datei herunterladen?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     wc.DownloadFile("http://downloads.example/plugins/" & f, PluginFolder & f)
                     PluginManager.CreatePlugin(PluginFolder & f)

@@ -314,9 +314,9 @@ Public Class frmPlugins
 
     Private Sub cmdDeactUnneeded_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeactUnneeded.Click
         Dim Deflists As List(Of String)
-        Dim Result As New frmSelectDefinitions
+        Dim dlgSelectDefs As New frmSelectDefinitions
 
-        Deflists = Result.GetSelectedDefinitionLists("Berücksichtigte Definitionslisten wählen")
+        Deflists = dlgSelectDefs.GetSelectedDefinitionLists("Berücksichtigte Definitionslisten wählen")
         ' Nothing or an empty list means the user chose no lists, so nothing is changed.
         If Deflists Is Nothing OrElse Deflists.Count = 0 Then Exit Sub
 
@@ -329,10 +329,10 @@ Public Class frmPlugins
 
             ' Encoding.Default is used unless the file starts with a byte order mark.
             Dim DocReader As New IO.StreamReader(DeflistFilename, System.Text.Encoding.Default, True)
-            Dim DoctoConvert As String = DocReader.ReadToEnd
+            Dim DocText As String = DocReader.ReadToEnd
             DocReader.Close()
 
-            For Each match As System.Text.RegularExpressions.Match In rePluginID.Matches(DoctoConvert, 0)
+            For Each match As System.Text.RegularExpressions.Match In rePluginID.Matches(DocText, 0)
                 If match.Success Then UsedPluginIDs.Add(match.Groups("PluginID").Value)
             Next
         Next

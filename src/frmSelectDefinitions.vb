@@ -51,7 +51,7 @@ Partial Public Class frmSelectDefinitions
   ''' the checked positions, possibly none, which match DefinitionManager.Definitions because
   ''' FillList adds one row per definition in that order.
   ''' </summary>
-  Public Function GetSelectedDefIndecies(ByVal Title As String) As List(Of Integer)
+  Public Function GetSelectedDefIndices(ByVal Title As String) As List(Of Integer)
     If DefinitionManager.Definitions.Count = 0 Then Return Nothing
     Me.Text = Title
     FillList()
