@@ -201,8 +201,8 @@ DefinitionLoadCompleted:
 
         RestartAfterProgramEnd = AndRestart
 
-        ' When the list has changed, the window closes at once and FinishProgramEnd runs later as the
-        ' callback with the user's answer.
+        ' When the list has changed, the window closes at once and FinishProgramEnd runs later as
+        ' the callback with the user's answer.
         If DefinitionListHasChanged Then 'Definitionsliste speichern?
             If Not MainForm Is Nothing Then
                 MainForm.CloseAfterFadeOut = 1

@@ -14,8 +14,8 @@ Public Class frmBackupImporter
         If MessageBox.Show("Achtung! Wenn Sie den Vorgang fortsetzen, werden alle bereits vorhandenen Definitionslisten, die in der Backupdatei ebenfalls vorhanden sind, überschrieben! Wollen Sie wirklich fortfahren?", _
                            "Achtung", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.No Then
             If lstDefLists.Items.Count = 0 Then Return
-            ' While CheckingAll is set, ItemCheck skips its per-file overwrite prompt, because the warning
-            ' above already covers every file.
+            ' While CheckingAll is set, ItemCheck skips its per-file overwrite prompt, because the
+            ' warning above already covers every file.
             CheckingAll = True
             For i = 0 To lstDefLists.Items.Count - 1
                 lstDefLists.SetItemChecked(i, True)
