@@ -25,7 +25,7 @@ Friend Module ProgramManagment
     Private Const WM_COPYDATA As Integer = &H4A
     Friend LogFile As String
     Private Structure COPYDATASTRUCT
-        Public dwData As Integer
+        Public dwData As IntPtr
         Public cbData As Integer
         Public lpData As String
     End Structure
@@ -429,18 +429,15 @@ DefinitionLoadCompleted:
             Req.Method = "POST"
 
             Dim PostData As String = "--AaB03x" & vbNewLine & "Content-Disposition: form-data; name=""Datei""; filename=""" & RemoteFileName & """" & vbNewLine & "Content-Transfer-Encoding: binary" & vbNewLine & "Content-Type: application/octet-stream" & vbNewLine & vbNewLine
-            ' The file is read as UTF-8 text and encoded again, so this suits text files such as
-            ' the log.
-            Using Reader As New StreamReader(File.FullName, System.Text.Encoding.UTF8)
-                PostData &= Reader.ReadToEnd & vbNewLine
-                PostData &= "--AaB03x--"
-            End Using
-
-            Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(PostData)
-            ' The length is counted in bytes after encoding, not in string characters.
-            Req.ContentLength = byteArray.Length
+            ' The file's bytes are sent unchanged between the part header and the closing
+            ' boundary, so a UTF-16 list arrives as it was written.
+            Dim byteArrays As Byte()() = {System.Text.Encoding.UTF8.GetBytes(PostData), IO.File.ReadAllBytes(File.FullName), System.Text.Encoding.UTF8.GetBytes(vbNewLine & "--AaB03x--")}
+            ' The length is counted in bytes, not in string characters.
+            Req.ContentLength = byteArrays(0).Length + byteArrays(1).Length + byteArrays(2).Length
             Dim RStream As Stream = Req.GetRequestStream
-            RStream.Write(byteArray, 0, byteArray.Length)
+            For Each byteArray As Byte() In byteArrays
+                RStream.Write(byteArray, 0, byteArray.Length)
+            Next
             RStream.Close()
 
             Dim Resp As WebResponse = Req.GetResponse

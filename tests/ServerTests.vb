@@ -160,7 +160,24 @@ Public Class ServerTests
                 Exchange.cmdLöschen.PerformClick()
             End Using
             Assert.False(File.Exists(Path.Combine(Folder, "Geteilt.x10Rec")))
+
+            ' A list that the program saved (UTF-16) comes back through the exchange and loads.
+            AddDefinitions(NewDefinition(RemoteID, 3, MsgBoxAction("geteilt")))
+            DefinitionManager.SaveDefinitionList(DefinitionManager.ActiveDefinitionList)
+            Exchange.RefreshLocal()
+            Exchange.lstLokal.SelectedItem = "Definitionen.x10Rec"
+            Using New DialogAnswerer(DialogAnswerer.Type("upload"), DialogAnswerer.Click("OK"))
+                Exchange.cmdUpload.PerformClick()
+            End Using
+            File.Move(Path.Combine(ServerFolder, "Definitionen.x10Rec"), Path.Combine(ServerFolder, "deflists/Hochgeladen.x10Rec"))
+            Exchange.RefreshRemote()
+            Exchange.lstRemote.SelectedItem = "Hochgeladen.x10Rec"
+            Exchange.cmdDownload.PerformClick()
         End Using
+        Using New DialogAnswerer()
+            DefinitionManager.LoadDefinitionList(Path.Combine(Folder, "Hochgeladen.x10Rec"))
+        End Using
+        Assert.Equal({"geteilt"}, DefinitionManager.Definitions.Select(Function(d) d.Output(0).AdditionalInformation))
     End Sub
 
     <Fact> Public Sub PluginFileNamedByTheServerIsUsed()

@@ -123,14 +123,17 @@ Public Class Server
     ''' <summary>Stores the file of a multipart/form-data body in the folder.</summary>
     Private Function Upload(ByVal ContentType As String, ByVal Body() As Byte) As String
         Dim Boundary = "--" & ContentType.Substring(ContentType.IndexOf("boundary=") + 9).Trim(""""c)
-        Dim Text = Encoding.UTF8.GetString(Body)
+        ' Latin-1 gives one character a byte, so positions in Text are positions in Body.
+        Dim Text = Encoding.GetEncoding(28591).GetString(Body)
         Dim HeaderEnd = Text.IndexOf(vbCrLf & vbCrLf)
         Dim NameAt = Text.IndexOf("filename=""")
         If HeaderEnd < 0 OrElse NameAt < 0 OrElse NameAt > HeaderEnd Then Return "error"
-        Dim Name = Path.GetFileName(Text.Substring(NameAt + 10, Text.IndexOf("""", NameAt + 10) - NameAt - 10))
+        Dim Name = Path.GetFileName(Encoding.UTF8.GetString(Body, NameAt + 10, Text.IndexOf("""", NameAt + 10) - NameAt - 10))
         If Name = "" Then Return "error"
-        Dim Content = Text.Substring(HeaderEnd + 4, Text.IndexOf(vbCrLf & Boundary, HeaderEnd) - HeaderEnd - 4)
-        IO.File.WriteAllBytes(Path.Combine(Folder, Name), Encoding.UTF8.GetBytes(Content))
+        ' The part's bytes are stored as they were sent.
+        Dim ContentEnd = Text.LastIndexOf(vbCrLf & Boundary)
+        If ContentEnd < HeaderEnd + 4 Then Return "error"
+        IO.File.WriteAllBytes(Path.Combine(Folder, Name), Body.Skip(HeaderEnd + 4).Take(ContentEnd - HeaderEnd - 4).ToArray)
         Return "uploaded"
     End Function
 
