@@ -588,14 +588,14 @@ Partial Public Class frmMain
             ' first
             For Each idx As Integer In liSelectedItems
                 For Each act As StrucAction In defActions.Output
-                    DefinitionManager.Definitions(idx).Output.Insert(defActions.Output.IndexOf(act), act)
+                    DefinitionManager.Definitions(idx).Output.Insert(defActions.Output.IndexOf(act), act.Clone)
                 Next
             Next
         Else
             ' last
             For Each idx As Integer In liSelectedItems
                 For Each act As StrucAction In defActions.Output
-                    DefinitionManager.Definitions(idx).Output.Add(act)
+                    DefinitionManager.Definitions(idx).Output.Add(act.Clone)
                 Next
             Next
         End If

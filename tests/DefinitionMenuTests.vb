@@ -160,6 +160,7 @@ Public Class DefinitionMenuTests
         Dim Main = OpenMainForm()
         For Each Answer In {"Yes", "No"}
             Using New DialogAnswerer(DialogAnswerer.Work(Of frmSelectDefinitions)(Sub(f)
+                                                                                      f.lstDefs.SetItemChecked(0, True)
                                                                                       f.lstDefs.SetItemChecked(1, True)
                                                                                       f.OK_Button.PerformClick()
                                                                                   End Sub),
@@ -172,7 +173,11 @@ Public Class DefinitionMenuTests
                 Main.ActionsZuMehrerenDefinitionenHinzufügenToolStripMenuItem.PerformClick()
             End Using
         Next
-        Assert.Equal({"A"}, DefinitionManager.Definitions(0).Output.Select(Function(a) a.AdditionalInformation))
+        Assert.Equal({"Yes1", "Yes2", "A", "No1", "No2"}, DefinitionManager.Definitions(0).Output.Select(Function(a) a.AdditionalInformation))
+        Assert.Equal({"Yes1", "Yes2", "B", "No1", "No2"}, DefinitionManager.Definitions(1).Output.Select(Function(a) a.AdditionalInformation))
+        ' Each definition has its own actions: a change to one leaves the other as it was.
+        DefinitionManager.Definitions(0).Output(0).AdditionalInformation = "geändert"
+        DefinitionManager.Definitions(0).Output(4).AdditionalInformation = "geändert"
         Assert.Equal({"Yes1", "Yes2", "B", "No1", "No2"}, DefinitionManager.Definitions(1).Output.Select(Function(a) a.AdditionalInformation))
         Assert.Equal("Mehrere Aktionen", Main.lstDefinitions.Items(1).SubItems(1).Text)
         Assert.True(DefinitionManager.DefinitionListHasChanged)
