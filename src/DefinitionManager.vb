@@ -297,6 +297,8 @@ Module DefinitionManager
             ' The definitions read so far are replaced by the open list, so that saving does not
             ' write them over it.
             If ActiveDefinitionList <> ListPath AndAlso File.Exists(ActiveDefinitionList) Then LoadDefinitionList(ActiveDefinitionList) : Exit Sub
+            ' Otherwise the main window shows the lists as they now are.
+            If MainForm IsNot Nothing Then MainForm.UpdateDefinitionListWithInvoke()
         End Try
 
         'Inaktive Definitionen anzeigen, falls welche geladen wurden

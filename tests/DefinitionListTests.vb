@@ -42,6 +42,16 @@ Public Class DefinitionListTests
         End Using
         Assert.Equal(Opened, DefinitionManager.ActiveDefinitionList)
         Assert.Equal({"alt"}, DefinitionManager.Definitions.Select(Function(d) d.Output(0).AdditionalInformation))
+
+        ' When the open list itself is broken, the main window shows the lists as they now are.
+        Dim Main = OpenMainForm()
+        Assert.Equal(1, Main.lstDefinitions.Items.Count)
+        File.WriteAllText(Opened, "kein XML")
+        Using New DialogAnswerer(DialogAnswerer.Click("OK"))
+            DefinitionManager.LoadDefinitionList(Opened)
+        End Using
+        Assert.Empty(DefinitionManager.Definitions)
+        Assert.Empty(Main.lstDefinitions.Items)
     End Sub
 
     <Fact> Public Sub SettingsAreSavedAndReadBack()
