@@ -170,8 +170,8 @@ Partial Public Class frmMain
 
         lstDefinitions.Items.Clear()
 
-        ' An empty list returns before ZusInfAktualisieren and ColorList run.
-        If DefinitionManager.Definitions.Count = 0 Then Exit Sub ' nothing to show
+        ' An empty list only empties the info panel and returns before ColorList runs.
+        If DefinitionManager.Definitions.Count = 0 Then ZusInfAktualisieren() : Exit Sub ' nothing to show
 
         For Each def In DefinitionManager.Definitions
             ' A definition with zero outputs falls into the else branch as well and shows the

@@ -46,12 +46,14 @@ Public Class DefinitionListTests
         ' When the open list itself is broken, the main window shows the lists as they now are.
         Dim Main = OpenMainForm()
         Assert.Equal(1, Main.lstDefinitions.Items.Count)
+        Main.lstDefinitions.Items(0).Selected = True
         File.WriteAllText(Opened, "kein XML")
         Using New DialogAnswerer(DialogAnswerer.Click("OK"))
             DefinitionManager.LoadDefinitionList(Opened)
         End Using
         Assert.Empty(DefinitionManager.Definitions)
         Assert.Empty(Main.lstDefinitions.Items)
+        Assert.Empty(Main.cboOut.Items)
     End Sub
 
     <Fact> Public Sub SettingsAreSavedAndReadBack()
